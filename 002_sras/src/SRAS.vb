@@ -1,0 +1,5 @@
+''' <summary>
+''' Holds only usage text; startup is always cancelled before it appears.
+''' </summary>
+Public Class SRAS
+End Class

@@ -1,0 +1,9 @@
+Imports System.Windows.Forms
+Imports System.Drawing.Drawing2D
+
+Public Module modMain
+    Public Sub Main()
+        ' Application.Run blocks until frmFSW closes, and the program exits when Main returns.
+        Application.Run(New frmFSW)
+    End Sub
+End Module

@@ -1,0 +1,6 @@
+Partial Public Class TaskConfigurator
+    Inherits WorkSpace
+#Region "Properties"
+#End Region
+
+End Class
