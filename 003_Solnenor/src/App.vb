@@ -3,7 +3,6 @@ Imports Microsoft.Win32
 Imports System.Xml
 Imports System.IO
 Imports System.Security.Cryptography
-Imports Solnenor.Logger
 
 ' Application wide configurable and other settings.
 Public Class App
@@ -87,9 +86,9 @@ Public Class App
 
             pStatus = "Check if log file exists: "
             ' Create log file entry if the file does not exist
-            If Not File.Exists(App.getErrorLogFile) Then
+            If Not IO.File.Exists(App.getErrorLogFile) Then
                 pStatus = "Create log file: "
-                Dim fs As FileStream = File.Create(App.getErrorLogFile)
+                Dim fs As FileStream = IO.File.Create(App.getErrorLogFile)
                 Dim sw As New StreamWriter(fs)
                 sw.WriteLine("===========================================================")
                 sw.WriteLine("- Solnenor! Backup log file")
@@ -345,7 +344,7 @@ Public Class App
     Public Shared Function getHelpContent(pHelpId As String) As String
         Dim pContent As String = Nothing
         Dim pFile As String = getHelpPath() & pHelpId & ".html"
-        If File.Exists(pFile) Then
+        If IO.File.Exists(pFile) Then
             pContent = IO.File.ReadAllText(pFile)
         Else
             pContent = pFile & " not found"
@@ -432,8 +431,8 @@ Public Class App
 
     Shared Sub createAppPropertyFile()
         Dim w As StreamWriter
-        If Not File.Exists(App.getAppPropertyFile) Then 'if file is not exists then we create it.
-            Dim fs As FileStream = File.Create(getAppPropertyFile) 'create the file
+        If Not IO.File.Exists(App.getAppPropertyFile) Then 'if file is not exists then we create it.
+            Dim fs As FileStream = IO.File.Create(getAppPropertyFile) 'create the file
             w = New StreamWriter(fs)
             w.WriteLine("<Config>")
             w.WriteLine("</Config>")
@@ -585,7 +584,7 @@ Public Class App
 
     ' Check config file
     Public Shared Function hasConfigFile() As Boolean
-        Return File.Exists(getAppPropertyFile)
+        Return IO.File.Exists(getAppPropertyFile)
     End Function
 
     ' Retrieve a property value

@@ -29,6 +29,13 @@ Public Class DirTree
     Private Const m_IMG_CHECKBOX_CHECKED As Int32 = 2
     Private Const m_IMG_CHECKBOX_INDETERMINATE As Int32 = 3
 
+    Public Enum CheckBoxState
+        None = m_IMG_CHECKBOX_NONE
+        Unchecked = m_IMG_CHECKBOX_UNCHECKED
+        Checked = m_IMG_CHECKBOX_CHECKED
+        Indeterminate = m_IMG_CHECKBOX_INDETERMINATE
+    End Enum
+
 #End Region
 
 #Region " Structs "

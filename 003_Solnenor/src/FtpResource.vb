@@ -83,7 +83,7 @@ Public Class FtpResource
 
         Dim vResult As Enums.BackupResult = Enums.BackupResult.notprocessed
         Dim vTargetDir As String = Me.basePath
-        Dim vTargetFileName As String = Me.get_targetFileName(pFullPath)
+        Dim vTargetFileName As String = Me.targetFileName(pFullPath)
 
         vTargetDir = vTargetDir.Replace("\", "/")
         vTargetFileName = vTargetFileName.Replace("\", "/")

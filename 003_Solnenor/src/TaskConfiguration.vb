@@ -4,6 +4,7 @@ Imports System.Xml
 Imports System.IO
 Imports MyFTP
 Imports System.Math
+Imports Solnenor.App
 
 ''' <summary>
 ''' This class holds one backup task's settings and its target resource. It persists them as CDATA
@@ -454,7 +455,7 @@ Public Class TaskConfiguration
             Dim aPath As String = ""
             Try
                 aPath = System.IO.Path.GetPathRoot(TargetPath)
-                TargetType = DriveType(aPath)
+                TargetType = App.DriveType(aPath)
             Catch e As Exception
                 TargetType = App.DriveTypes.Unknown
             End Try
@@ -599,7 +600,7 @@ Public Class TaskConfiguration
         Dim lFile As String
         For Each lFile In Directory.GetFiles(getBackLogPath(Name), getBackLogFilter())
             Try
-                File.Delete(lFile)
+                IO.File.Delete(lFile)
             Catch e As Exception
                 deleteBacklog = False
                 gErrorHandler.WriteToErrorLog("Could not delete backlogfile " & e.Message, e, "Deleting configuration", True)
@@ -617,9 +618,9 @@ Public Class TaskConfiguration
     ''' </summary>
     Public Function deleteConfig() As Boolean
         'delete Confituration
-        File.Delete(App.getConfigFile(Name))
+        IO.File.Delete(App.getConfigFile(Name))
         'delete filters
-        File.Delete(App.getFilterFile(Name))
+        IO.File.Delete(App.getFilterFile(Name))
         Dim lResult As Boolean
         lResult = deleteBacklog(True)
         gConfigFile = ""
@@ -816,7 +817,7 @@ Public Class TaskConfiguration
         ' The old file is removed only after the new one has been written. If Save throws, the
         ' previous config stays on disk.
         If Not gOldConfigFile = "" And Not gConfigFile = gOldConfigFile Then
-            File.Delete(App.getConfigPath() & App.getPathSeperator() & gOldConfigFile)
+            IO.File.Delete(App.getConfigPath() & App.getPathSeperator() & gOldConfigFile)
         End If
         If Not aSilent Then
             NotificationManager.NotifyInfo(gName, "Configuration is saved.", False)

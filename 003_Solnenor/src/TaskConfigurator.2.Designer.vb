@@ -1,4 +1,4 @@
-Imports TorleTra.Controls
+Imports BlueActivity.Controls
 
 Partial Class TaskConfigurator
     Inherits WorkSpace
@@ -151,10 +151,10 @@ Partial Class TaskConfigurator
         Me.AddMaskToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.EditMaskToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.DeleteMaskToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
-        Me.ColorWithAlpha3 = New TorleTra.Controls.ColorWithAlpha
-        Me.ColorWithAlpha4 = New TorleTra.Controls.ColorWithAlpha
-        Me.ColorWithAlpha1 = New TorleTra.Controls.ColorWithAlpha
-        Me.ColorWithAlpha2 = New TorleTra.Controls.ColorWithAlpha
+        Me.ColorWithAlpha3 = New BlueActivity.Controls.ColorWithAlpha
+        Me.ColorWithAlpha4 = New BlueActivity.Controls.ColorWithAlpha
+        Me.ColorWithAlpha1 = New BlueActivity.Controls.ColorWithAlpha
+        Me.ColorWithAlpha2 = New BlueActivity.Controls.ColorWithAlpha
         Me.ilAutoHelp = New System.Windows.Forms.ImageList(Me.components)
         Me.SourceBrowserDialog = New System.Windows.Forms.FolderBrowserDialog
         Me.ttConfigValidator = New System.Windows.Forms.ToolTip(Me.components)

@@ -74,7 +74,7 @@ Partial Public Class TaskConfigurator
         End If
 
         'check source
-        If tbSourcePath.Text = "" And aValidateMode >= TaskConfigurator.ValidateMode.full Then
+        If tbSourcePath.Text = "" And aValidateMode >= TaskConfigurator.ValidateMode.save Then
             'source must be filled in
             addValidationError(tbSourcePath, ptnSourceTarget, "You must specify a source path!")
             r = True
@@ -87,7 +87,7 @@ Partial Public Class TaskConfigurator
         End If
 
         'check target
-        If tbTargetPath.Text = "" And aValidateMode >= TaskConfigurator.ValidateMode.full Then
+        If tbTargetPath.Text = "" And aValidateMode >= TaskConfigurator.ValidateMode.save Then
             'target must be filled in
             addValidationError(tbTargetPath, ptnSourceTarget, "You must specify a target path!")
             r = True

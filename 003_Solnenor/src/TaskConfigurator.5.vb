@@ -1,7 +1,6 @@
 Imports System.ComponentModel
 Imports System.IO
 Imports Solnenor.App
-Imports Solnenor.clsNetworking
 
 Partial Public Class TaskConfigurator
     Inherits WorkSpace

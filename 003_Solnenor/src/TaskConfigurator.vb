@@ -19,8 +19,8 @@ Partial Public Class TaskConfigurator
     Friend WithEvents Label2 As System.Windows.Forms.Label
     Friend WithEvents Label3 As System.Windows.Forms.Label
     Friend WithEvents ilAutoHelp As System.Windows.Forms.ImageList
-    Friend WithEvents ColorWithAlpha1 As TorleTra.Controls.ColorWithAlpha
-    Friend WithEvents ColorWithAlpha2 As TorleTra.Controls.ColorWithAlpha
+    Friend WithEvents ColorWithAlpha1 As BlueActivity.Controls.ColorWithAlpha
+    Friend WithEvents ColorWithAlpha2 As BlueActivity.Controls.ColorWithAlpha
     Friend WithEvents ilTypes As System.Windows.Forms.ImageList
     Friend WithEvents ttConfigValidator As System.Windows.Forms.ToolTip
     Friend WithEvents TargetBrowserDialog As System.Windows.Forms.FolderBrowserDialog

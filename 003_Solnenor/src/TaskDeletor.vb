@@ -1,3 +1,5 @@
+Imports Solnenor.App
+
 Public Class TaskDeletor
     Inherits WorkSpace
     Private gConfig As TaskConfiguration

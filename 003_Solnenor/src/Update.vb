@@ -33,7 +33,7 @@ Module Update
             End Try
         Catch ex As Exception
             ErrorHandler.GetInstance().WriteToLog("could not update: " & ex.Message)
-            ErrorHandler.GetInstance().WriteToErrorLog("could not update: " & ex.Message, ex.StackTrace.ToString, App.getAppFullName())
+            ErrorHandler.GetInstance().WriteToErrorLog("could not update: " & ex.Message, ex, App.getAppFullName())
             If Silent = False Then MsgBox("There was a problem running the Auto Update." & Chr(13) & ex.Message & Chr(13) & Chr(13) & "Please go to www.support-site.example/support" & Chr(13) & "or contact trouble@support-site.example", MsgBoxStyle.OkOnly + MsgBoxStyle.Critical)
             lStatus = UpdateStatus.Failure
         End Try

@@ -8,6 +8,26 @@ Partial Public Class WorkSpace
 #Region "Instant help support"
     Public Event setInstantHelp(ByVal pHelpMessage As String)
 
+    ''' <summary>
+    ''' Hooks the control and all its children, so pointing at one raises setInstantHelp with the
+    ''' key "ParentName.ControlName" and shows its tooltip text in autoHelpLabel.
+    ''' </summary>
+    Private Sub setInstantHelpHandler(ByVal aControl As Control)
+        AddHandler aControl.MouseEnter, AddressOf instantHelpHandler
+        For Each lChild As Control In aControl.Controls
+            setInstantHelpHandler(lChild)
+        Next
+    End Sub
+
+    Private Sub instantHelpHandler(ByVal aSender As Object, ByVal e As EventArgs)
+        Dim c As Control = DirectCast(aSender, Control)
+        Dim lName As String = c.Parent.Name & "." & c.Name
+        If Not autoHelp Or lName = gLastObjectName Then Exit Sub
+        gLastObjectName = lName
+        If autoHelpLabel IsNot Nothing Then autoHelpLabel.Text = ttRealTimeHelp.GetToolTip(c)
+        RaiseEvent setInstantHelp(lName)
+    End Sub
+
 #End Region
 
 

@@ -35,4 +35,14 @@ Namespace My
 			End Get
 		End Property
 	End Class
+
+	<Global.Microsoft.VisualBasic.HideModuleNameAttribute()> _
+	Friend Module MySettingsProperty
+
+		Friend ReadOnly Property Settings() As Global.sras.My.MySettings
+			Get
+				Return Global.sras.My.MySettings.Default
+			End Get
+		End Property
+	End Module
 End Namespace
