@@ -492,7 +492,7 @@ Partial Public Class MainSettings : Inherits WorkSpace
     End Sub
 
     Private Sub bSelfRestoreNow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bSelfRestoreNow.Click
-        SelfBackup.doSelfBackupUI(Me.tbSelfBackupPath.Text)
+        SelfBackup.doSelfRestore(Me.tbSelfBackupPath.Text)
     End Sub
 
 End Class
