@@ -92,7 +92,7 @@ Public Class FtpResource
         ' the upload loop ends.
         If (Me.gDoVersioning) Then vTargetFullPath = Me.getVersionedTargetName(vTargetFileName)
 
-        Me.makeDir(vTargetDir)
+        Me.makeDir(IO.Path.GetDirectoryName(vTargetFullPath))
         gFtp.OpenUpload(pFullPath, vTargetFullPath, False)
         While gFtp.DoUpload > 0
             ' Percent of the file sent so far, e.g. 512 of 2048 bytes gives 25.
@@ -222,7 +222,7 @@ Public Class FtpResource
         ' deleted.
         If vCount > aVersionsToKeep Then
             For Each vFil As String In vList
-                Me.deleteFile(vFil)
+                Me.deleteFile(vDir & "/" & vFil)
                 vCount -= 1
                 vRes = Enums.BackupResult.processed
                 If vCount <= aVersionsToKeep Then Exit For
