@@ -38,7 +38,7 @@ Public Class NotificationManager
     Public Shared Sub addMessage(ByVal aMessage As String)
         gLastMessagesQueue.Add(Now & " " & aMessage)
         If (gLastMessagesQueue.Count > 100) Then
-            gLastMessagesQueue.RemoveRange(100, gLastMessagesQueue.Count - 100)
+            gLastMessagesQueue.RemoveRange(0, gLastMessagesQueue.Count - 100)
         End If
     End Sub
 

@@ -1,0 +1,62 @@
+Imports System.Reflection
+
+' The program keeps its state in shared members (App, NotificationManager), so tests run one at a time.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Answers the message boxes the program shows while it lives, as a user would, and keeps their text.
+''' </summary>
+Friend Class DialogAnswerer
+    Implements IDisposable
+
+    Public ReadOnly Texts As New List(Of String)
+    Private ReadOnly gAnswer As DialogResult
+    Private gStop As Boolean
+
+    Public Sub New(ByVal aAnswer As DialogResult)
+        gAnswer = aAnswer
+        Dim lThread As New Threading.Thread(AddressOf watch)
+        lThread.IsBackground = True
+        lThread.Start()
+    End Sub
+
+    Private Sub watch()
+        While Not gStop
+            Try
+                For Each lForm As Form In Application.OpenForms
+                    If lForm.GetType.Name = "MessageBoxForm" AndAlso lForm.Visible AndAlso lForm.Tag Is Nothing Then
+                        lForm.Tag = Me
+                        Dim lText As String = lForm.Text
+                        For Each lField As FieldInfo In lForm.GetType.GetFields(BindingFlags.Instance Or BindingFlags.NonPublic)
+                            If lField.FieldType Is GetType(String) Then lText &= "|" & CStr(lField.GetValue(lForm))
+                        Next
+                        SyncLock Texts
+                            Texts.Add(lText)
+                        End SyncLock
+                        lForm.BeginInvoke(New MethodInvoker(Sub() lForm.DialogResult = gAnswer))
+                        Exit For
+                    End If
+                Next
+            Catch ex As InvalidOperationException
+                ' the list of open forms changed while it was read; look again
+            End Try
+            Threading.Thread.Sleep(50)
+        End While
+    End Sub
+
+    ''' <summary>The texts of all boxes answered so far, once at least aCount were shown.</summary>
+    Public Function WaitFor(ByVal aCount As Integer, Optional ByVal aSeconds As Integer = 30) As String
+        Dim lEnd As DateTime = Now.AddSeconds(aSeconds)
+        While Now < lEnd
+            SyncLock Texts
+                If Texts.Count >= aCount Then Return String.Join(vbLf, Texts)
+            End SyncLock
+            Threading.Thread.Sleep(50)
+        End While
+        Return String.Join(vbLf, Texts)
+    End Function
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        gStop = True
+    End Sub
+End Class

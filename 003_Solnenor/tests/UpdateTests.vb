@@ -1,0 +1,52 @@
+' Against stubs/vendorserver, started by .ci/test and reached through http_proxy.
+Public Class UpdateTests
+    Private Const UpdateServer As String = "http://update.quaritec.com/"
+
+    Private Shared Sub holdVersion(ByVal aVersion As String)
+        IO.File.WriteAllText(Path.Combine(Environment.GetEnvironmentVariable("VENDOR_STATE"), "version"), aVersion)
+    End Sub
+
+    <Fact>
+    Public Sub CheckNowSaysUpToDateWhenTheServerHoldsTheRunningVersion()
+        holdVersion(Application.ProductVersion)
+        Using lBoxes As New DialogAnswerer(DialogResult.OK)
+            App.checkForUpdate(True)
+            Assert.Contains("Your version of " & App.getDisplayName & " is up to date.", lBoxes.WaitFor(1))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub NewerVersionIsOfferedAndOnlyYesStartsTheUpdater()
+        holdVersion("99.1")
+        Dim lRecord As String = Environment.GetEnvironmentVariable("AUTOUPDATE_RECORD")
+        IO.File.Delete(lRecord)
+        Using lBoxes As New DialogAnswerer(DialogResult.No)
+            Assert.Equal(Updater.UpdateStatus.UpToDate, New Updater().AutoUpdate("", UpdateServer, False))
+            Assert.Contains("(99.1) is available", lBoxes.WaitFor(1))
+        End Using
+        Assert.False(IO.File.Exists(lRecord))
+        Using lBoxes As New DialogAnswerer(DialogResult.Yes)
+            Assert.Equal(Updater.UpdateStatus.OutOfDate, New Updater().AutoUpdate("", UpdateServer, False))
+        End Using
+        Dim lEnd As DateTime = Now.AddSeconds(30)
+        While Not IO.File.Exists(lRecord) And Now < lEnd
+            Threading.Thread.Sleep(100)
+        End While
+        Assert.Contains(App.getAppName, IO.File.ReadAllText(lRecord))
+    End Sub
+
+    <Fact>
+    Public Sub UnreachableServerIsLoggedAndShown()
+        Dim lProxy As Net.IWebProxy = Net.WebRequest.DefaultWebProxy
+        Net.WebRequest.DefaultWebProxy = New Net.WebProxy("http://127.0.0.1:9")
+        Try
+            Using lBoxes As New DialogAnswerer(DialogResult.OK)
+                Assert.Equal(Updater.UpdateStatus.Failure, New Updater().AutoUpdate("", UpdateServer, False))
+                Assert.Contains("There was a problem running the Auto Update.", lBoxes.WaitFor(1))
+            End Using
+        Finally
+            Net.WebRequest.DefaultWebProxy = lProxy
+        End Try
+        Assert.Contains("could not update", IO.File.ReadAllText(App.getErrorLogFile))
+    End Sub
+End Class
