@@ -52,7 +52,7 @@ Partial Class AlreadyStarted
         Me.btRetry.Location = New System.Drawing.Point(216, 84)
         Me.btRetry.Name = "btRetry"
         Me.btRetry.Size = New System.Drawing.Size(75, 23)
-        Me.btRetry.TabIndex = 2
+        Me.btRetry.TabIndex = 3
         Me.btRetry.Text = "Retry"
         Me.btRetry.UseVisualStyleBackColor = True
         '
@@ -62,7 +62,7 @@ Partial Class AlreadyStarted
         Me.btCancel.Location = New System.Drawing.Point(297, 84)
         Me.btCancel.Name = "btCancel"
         Me.btCancel.Size = New System.Drawing.Size(75, 23)
-        Me.btCancel.TabIndex = 3
+        Me.btCancel.TabIndex = 2
         Me.btCancel.Text = "Cancel"
         Me.btCancel.UseVisualStyleBackColor = True
         '

@@ -17,6 +17,12 @@ Public Class frmFSW
     Private gShownRequest As NotificationRequest = Nothing
 
     Public Sub New()
+        ' The first start is told apart before the designer runs: the workspace reads properties
+        ' when it is built, and a missing config file is then created as a side effect.
+        App.createLogFile()
+        App.isFirstTime = Not App.hasConfigFile
+        If App.isFirstTime Then App.createConfigFile()
+
         ' This call is required by the designer.
         InitializeComponent()
 
@@ -35,15 +41,12 @@ Public Class frmFSW
     End Sub
 
     ''' <summary>
-    ''' The start-up work, in this order: log file, config file (its absence marks the first
-    ''' start), notification choices, first-start wizard, task upgrade when the stored version
-    ''' differs, saved tasks, workspace, run phase, update check, self backup, and a warning when
-    ''' the last run did not end gracefully. The status then reads "running" until a clean end.
+    ''' The start-up work after log and config file (see New), in this order: notification
+    ''' choices, first-start wizard, task upgrade when the stored version differs, saved tasks,
+    ''' workspace, run phase, update check, self backup, and a warning when the last run did not
+    ''' end gracefully. The status then reads "running" until a clean end.
     ''' </summary>
     Private Sub startUp()
-        App.createLogFile()
-        App.isFirstTime = Not App.hasConfigFile
-        If App.isFirstTime Then App.createConfigFile()
         Info.initialize()
 
         If App.isFirstTime Then Wizard_FirstTime.ShowDialog()

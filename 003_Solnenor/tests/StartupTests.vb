@@ -1,0 +1,178 @@
+Imports System.Reflection
+
+''' <summary>
+''' The main window as the program starts it, each test on a profile of its own (XDG_CONFIG_HOME);
+''' the status value Mono keeps in the real registry is put back afterwards.
+''' </summary>
+Public Class StartupTests
+    Implements IDisposable
+
+    Private ReadOnly gRoot As String = Path.Combine(Path.GetTempPath(), "startuptests-" & Guid.NewGuid().ToString("N"))
+    Private ReadOnly gOldConfigHome As String = Environment.GetEnvironmentVariable("XDG_CONFIG_HOME")
+    Private ReadOnly gOldStatus As String
+    Private gMain As frmFSW
+
+    Public Sub New()
+        Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", gRoot)
+        gOldStatus = App.getAppStatus(Nothing)
+        ' One start per process in real use; each test is a new start.
+        NotificationManager.shuttingDown = False
+        App.appIcon = Nothing
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        If gMain IsNot Nothing AndAlso Not gMain.IsDisposed Then gMain.Close()
+        Using lKey As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\Quaritec\Solnenor")
+            If gOldStatus Is Nothing Then lKey.DeleteValue("status", False) Else lKey.SetValue("status", gOldStatus)
+        End Using
+        Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", gOldConfigHome)
+        Try
+            Directory.Delete(gRoot, True)
+        Catch ex As IOException
+        End Try
+    End Sub
+
+    ''' <summary>A profile that has been started before, without the update check.</summary>
+    Private Shared Sub writeConfig(ByVal aXml As String)
+        Directory.CreateDirectory(App.getAppDataPath)
+        IO.File.WriteAllText(App.getAppPropertyFile, "<Config><UpdateOnStartup>N</UpdateOnStartup>" & aXml & "</Config>")
+    End Sub
+
+    Private Sub start()
+        gMain = New frmFSW
+        gMain.Show()
+        Application.DoEvents()
+    End Sub
+
+    Private Shared Function waitFor(ByVal aCondition As Func(Of Boolean), Optional ByVal aSeconds As Integer = 20) As Boolean
+        Dim lEnd As DateTime = Now.AddSeconds(aSeconds)
+        While Not aCondition() And Now < lEnd
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        End While
+        Return aCondition()
+    End Function
+
+    Private Shared Function shownForm(ByVal aTypeName As String, Optional ByVal aText As String = Nothing) As Form
+        For Each lForm As Form In Application.OpenForms
+            If lForm.GetType.Name = aTypeName AndAlso lForm.Visible AndAlso (aText Is Nothing OrElse lForm.Text = aText) Then Return lForm
+        Next
+        Return Nothing
+    End Function
+
+    Private Shared Function page(ByVal aName As String) As TabPage
+        Return WorkSpaceManager.getInstance.getOpenPages(aName)
+    End Function
+
+    <Fact>
+    Public Sub FirstStartShowsTheWizardStoresTheVersionAndCloseRecordsACleanEnd()
+        Dim lProxy As Net.IWebProxy = Net.WebRequest.DefaultWebProxy
+        Net.WebRequest.DefaultWebProxy = New Net.WebProxy("http://127.0.0.1:9")
+        Dim lWizardShown As Boolean = False
+        Using lTimer As New Timer With {.Interval = 50}
+            AddHandler lTimer.Tick, Sub()
+                                        Dim lWizard As Form = shownForm("Wizard_FirstTime")
+                                        If lWizard IsNot Nothing Then lWizardShown = True : lWizard.Close()
+                                    End Sub
+            lTimer.Start()
+            start()
+        End Using
+        ' the update check of a first start fails at the dead proxy before the proxy is put back
+        Assert.True(waitFor(Function() IO.File.ReadAllText(App.getErrorLogFile).Contains("could not update")))
+        Net.WebRequest.DefaultWebProxy = lProxy
+
+        Assert.True(lWizardShown And App.isFirstTime And App.hasConfigFile)
+        Assert.Equal(App.getAppVersion, App.getProperty("version", ""))
+        Assert.True(Info.showAbnormalTermination)
+        Assert.True(App.appIcon IsNot Nothing AndAlso App.appIcon.Visible)
+        Assert.Equal("running", App.getAppStatus(""))
+        gMain.Close()
+        Assert.Equal("gracefull", App.getAppStatus(""))
+    End Sub
+
+    <Fact>
+    Public Sub LaterStartUpgradesTasksOfAnOlderVersionAndWarnsAfterAnUncleanEnd()
+        writeConfig("<version>1.6.7</version>")
+        Directory.CreateDirectory(App.getConfigPath)
+        IO.File.WriteAllText(App.getConfigFile("UpgradeProbe"), "<Config><Name>UpgradeProbe</Name><Description/><ValidationId/>" &
+            "<Source>" & gRoot & "</Source><SUsr>user</SUsr><IncludeSubDirs>N</IncludeSubDirs><Target>" & gRoot & "</Target>" &
+            "<Filter/><StartMode>Manual</StartMode></Config>")
+        App.setAppStatus("running")
+        NotificationManager.getLastMessages().Clear()
+        Try
+            start()
+            Dim lTask As New TaskConfiguration(App.getConfigName("UpgradeProbe"))
+            Assert.True(lTask.loadConfig())
+            Assert.Equal("", lTask.SourceUser)
+            Assert.Equal(App.getAppVersion, App.getProperty("version", ""))
+            Assert.False(App.isFirstTime)
+            Assert.Contains(NotificationManager.getLastMessages().ToArray(), Function(m) CStr(m).Contains("was not ended properly"))
+        Finally
+            Microsoft.Win32.Registry.CurrentUser.DeleteSubKeyTree("Software\Quaritec\Tasks\UpgradeProbe", False)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub NotificationShowsAsTrayBalloonAndItsClickOpensTheRequestForm()
+        writeConfig("")
+        start()
+        Dim lForm As New RequestForm
+        NotificationManager.NotifyRequest("Probe", "Click to open", New NotificationRequest(NotificationRequest.NotifyType.Request, lForm, Nothing))
+        Assert.True(waitFor(Function() shownForm("BalloonWindow", "Click to open") IsNot Nothing, 30))
+        GetType(Control).GetMethod("OnMouseDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(
+            shownForm("BalloonWindow", "Click to open"), New Object() {New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)})
+        Assert.True(waitFor(Function() lForm.Visible))
+        lForm.Close()
+    End Sub
+
+    <Fact>
+    Public Sub TrayDoubleClickBringsBackTheWindowHiddenToTheTray()
+        writeConfig("")
+        start()
+        ' what minimizing does (a window manager reports the minimized state; Xvfb has none)
+        App.GuiVisible = False
+        App.Hide()
+        Assert.False(gMain.Visible)
+        GetType(NotifyIcon).GetMethod("OnDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(App.appIcon, New Object() {EventArgs.Empty})
+        Assert.True(gMain.Visible And gMain.WindowState = FormWindowState.Normal And App.GuiVisible)
+    End Sub
+
+    <Fact>
+    Public Sub MessagesListTheNotificationHistoryAndCloseRemovesTheTab()
+        writeConfig("")
+        start()
+        NotificationManager.NotifyInfo("Probe", "history entry")
+        WorkSpaceManager.getInstance.OpenMessages()
+        Dim lList As ListBox = DirectCast(page("MESSAGES_SCREEN").Controls.Find("lbMessages", True)(0), ListBox)
+        Assert.EndsWith("Probe:history entry", CStr(lList.Items(0)))
+        DirectCast(page("MESSAGES_SCREEN").Controls.Find("btClose", True)(0), Button).PerformClick()
+        Assert.Null(page("MESSAGES_SCREEN"))
+    End Sub
+
+    <Fact>
+    Public Sub RestoreConfigurationCopiesTheSelfBackupBack()
+        writeConfig("<SkilLevel>Expert</SkilLevel><Marker>now</Marker>")
+        Dim lSaved As String = Path.Combine(gRoot, "bak", App.getAppName & " settings")
+        Directory.CreateDirectory(Path.Combine(lSaved, "config"))
+        Directory.CreateDirectory(Path.Combine(lSaved, "groups"))
+        IO.File.WriteAllText(Path.Combine(lSaved, "Solnenor.xml"), "<Config><UpdateOnStartup>N</UpdateOnStartup><Marker>saved</Marker></Config>")
+        start()
+        WorkSpaceManager.getInstance.OpenSettings()
+        Dim lSettings As TabPage = page("SETTINGS_SCREEN")
+        Dim lTree As TreeView = DirectCast(lSettings.Controls.Find("tvSettings", True)(0), TreeView)
+        lTree.SelectedNode = lTree.Nodes.Find("nSelfBackup", True)(0)
+        lSettings.Controls.Find("tbSelfBackupPath", True)(0).Text = Path.Combine(gRoot, "bak")
+        DirectCast(lSettings.Controls.Find("bSelfRestoreNow", True)(0), Button).PerformClick()
+        Assert.Equal("saved", App.getProperty("Marker", ""))
+    End Sub
+
+    <Theory>
+    <InlineData("btRetry", DialogResult.Retry)>
+    <InlineData("btCancel", DialogResult.Cancel)>
+    Public Sub AlreadyStartedGoesOnWithRetryAndEndsWithTheOtherButton(ByVal aButton As String, ByVal aResult As DialogResult)
+        Using lDialog As New AlreadyStarted("Probe")
+            AddHandler lDialog.Shown, Sub() DirectCast(lDialog.Controls(aButton), Button).PerformClick()
+            Assert.Equal(aResult, lDialog.ShowDialog())
+        End Using
+    End Sub
+End Class
