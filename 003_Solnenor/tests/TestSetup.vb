@@ -1,8 +1,5 @@
 Imports System.Reflection
 
-' The program keeps its state in shared members (App, NotificationManager), so tests run one at a time.
-<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
-
 ''' <summary>
 ''' Answers the message boxes the program shows while it lives, as a user would, and keeps their text.
 ''' </summary>
@@ -60,3 +57,17 @@ Friend Class DialogAnswerer
         gStop = True
     End Sub
 End Class
+
+Friend Module TestHost
+    Private gDone As Boolean
+
+    ''' <summary>
+    ''' Runs the host-setup step (stubs/HostSetup) in the test domain, as the start command runs it before
+    ''' the program. Executing it also gives the domain an entry assembly, as a started program has.
+    ''' </summary>
+    Public Sub setUp()
+        If gDone Then Exit Sub
+        AppDomain.CurrentDomain.ExecuteAssembly(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "HostSetup.exe"))
+        gDone = True
+    End Sub
+End Module

@@ -2,6 +2,10 @@
 Public Class UpdateTests
     Private Const UpdateServer As String = "http://update.quaritec.com/"
 
+    Public Sub New()
+        TestHost.setUp()
+    End Sub
+
     Private Shared Sub holdVersion(ByVal aVersion As String)
         IO.File.WriteAllText(Path.Combine(Environment.GetEnvironmentVariable("VENDOR_STATE"), "version"), aVersion)
     End Sub
