@@ -1,0 +1,54 @@
+Imports System.Reflection
+
+' General settings' web jobs against stubs/vendorserver, started by .ci/test.
+Public Class MainSettingsTests
+    Private ReadOnly gSettings As MainSettings
+
+    Public Sub New()
+        TestHost.setUp()
+        gSettings = New MainSettings()
+    End Sub
+
+    Private Sub click(ByVal aHandler As String)
+        GetType(MainSettings).GetMethod(aHandler, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(gSettings, {Nothing, EventArgs.Empty})
+    End Sub
+
+    Private Shared Function throughDeadProxy(ByVal aAction As Action) As String
+        Dim lProxy As Net.IWebProxy = Net.WebRequest.DefaultWebProxy
+        Net.WebRequest.DefaultWebProxy = New Net.WebProxy("http://127.0.0.1:9")
+        Try
+            aAction()
+        Finally
+            Net.WebRequest.DefaultWebProxy = lProxy
+        End Try
+        Return String.Join(vbLf, NotificationManager.getLastMessages().ToArray())
+    End Function
+
+    <Fact>
+    Public Sub SendLogFileUploadsTheLogAndReportsAFailure()
+        Dim lLog As String = Path.Combine(Path.GetTempPath(), "errlog.log")
+        IO.File.WriteAllText(lLog, "log line " & Guid.NewGuid().ToString())
+        gSettings.tbLogFile.Text = lLog
+        click("btUpload_Click")
+        Dim lReceived As String = Path.Combine(Environment.GetEnvironmentVariable("VENDOR_STATE"), "upload", "errlog.log")
+        Assert.Equal(IO.File.ReadAllText(lLog), IO.File.ReadAllText(lReceived))
+
+        Assert.Contains("Could not upload the log file", throughDeadProxy(Sub() click("btUpload_Click")))
+    End Sub
+
+    <Fact>
+    Public Sub ProxyTestReportsSuccessAndFailureThroughTheEnteredProxy()
+        gSettings.rbUserSettings.Checked = True
+        gSettings.tbAddress.Text = "127.0.0.1"
+        gSettings.tbPort.Text = "8765"
+        Using lBoxes As New DialogAnswerer(DialogResult.OK)
+            click("Button1_Click")
+            Assert.Contains("Connection is successful!", lBoxes.WaitFor(1))
+        End Using
+        gSettings.tbPort.Text = "9"
+        Using lBoxes As New DialogAnswerer(DialogResult.OK)
+            click("Button1_Click")
+            Assert.Contains("Connection failed", lBoxes.WaitFor(1))
+        End Using
+    End Sub
+End Class
