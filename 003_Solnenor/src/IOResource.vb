@@ -130,6 +130,15 @@ Public Class IOResource
         End Set
     End Property
 
+    ''' <summary>
+    ''' basePath as it was set, placeholders unexpanded.
+    ''' </summary>
+    Public ReadOnly Property rawBasePath() As String
+        Get
+            Return gBasePath
+        End Get
+    End Property
+
     Public Property sourcePath() As String
         Get
             Return Me.gSourcePath
