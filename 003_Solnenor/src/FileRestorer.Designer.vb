@@ -158,7 +158,7 @@ Partial Class FileRestorer
         'chVersion
         '
         Me.chVersion.Text = "Version"
-        Me.chVersion.Width = 160
+        Me.chVersion.Width = 180
         '
         'chRestoreTo
         '
