@@ -85,7 +85,8 @@ Public Class FTP
         End If
         Dim vPattern As String = "^" & Regex.Escape(mask).Replace("\*", ".*").Replace("\?", ".") & "$"
         Dim vRes As New ArrayList
-        For Each vItem As FtpListItem In gClient.GetListing(vDir, FtpListOption.ForceList)
+        ' Listed by name, as most servers list a folder.
+        For Each vItem As FtpListItem In gClient.GetListing(vDir, FtpListOption.ForceList).OrderBy(Function(i) i.Name, StringComparer.Ordinal)
             If vItem.Type = FtpObjectType.File AndAlso Regex.IsMatch(vItem.Name, vPattern) Then vRes.Add(vItem.Input)
         Next
         Return vRes
