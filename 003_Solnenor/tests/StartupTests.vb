@@ -13,6 +13,7 @@ Public Class StartupTests
     Private gMain As frmFSW
 
     Public Sub New()
+        TestHost.setUp()
         Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", gRoot)
         gOldStatus = App.getAppStatus(Nothing)
         ' One start per process in real use; each test is a new start.
