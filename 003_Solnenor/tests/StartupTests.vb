@@ -16,8 +16,11 @@ Public Class StartupTests
         TestHost.setUp()
         Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", gRoot)
         gOldStatus = App.getAppStatus(Nothing)
-        ' One start per process in real use; each test is a new start.
+        ' One start per process in real use; each test is a new start. A closed window aborts
+        ' NotificationManager's worker, which leaves it marked running with its request queued.
         NotificationManager.shuttingDown = False
+        GetType(NotificationManager).GetField("gRunning", BindingFlags.NonPublic Or BindingFlags.Static).SetValue(Nothing, False)
+        DirectCast(GetType(NotificationManager).GetField("gRequestList", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing), ArrayList).Clear()
         App.appIcon = Nothing
     End Sub
 
@@ -61,6 +64,15 @@ Public Class StartupTests
         Return Nothing
     End Function
 
+    ''' <summary>The error log; empty while the program is writing to it.</summary>
+    Private Shared Function logText() As String
+        Try
+            Return IO.File.ReadAllText(App.getErrorLogFile)
+        Catch ex As IOException
+            Return ""
+        End Try
+    End Function
+
     Private Shared Function page(ByVal aName As String) As TabPage
         Return WorkSpaceManager.getInstance.getOpenPages(aName)
     End Function
@@ -70,17 +82,20 @@ Public Class StartupTests
         Dim lProxy As Net.IWebProxy = Net.WebRequest.DefaultWebProxy
         Net.WebRequest.DefaultWebProxy = New Net.WebProxy("http://127.0.0.1:9")
         Dim lWizardShown As Boolean = False
-        Using lTimer As New Timer With {.Interval = 50}
-            AddHandler lTimer.Tick, Sub()
-                                        Dim lWizard As Form = shownForm("Wizard_FirstTime")
-                                        If lWizard IsNot Nothing Then lWizardShown = True : lWizard.Close()
-                                    End Sub
-            lTimer.Start()
-            start()
-        End Using
-        ' the update check of a first start fails at the dead proxy before the proxy is put back
-        Assert.True(waitFor(Function() IO.File.ReadAllText(App.getErrorLogFile).Contains("could not update")))
-        Net.WebRequest.DefaultWebProxy = lProxy
+        Try
+            Using lTimer As New Timer With {.Interval = 50}
+                AddHandler lTimer.Tick, Sub()
+                                            Dim lWizard As Form = shownForm("Wizard_FirstTime")
+                                            If lWizard IsNot Nothing Then lWizardShown = True : lWizard.Close()
+                                        End Sub
+                lTimer.Start()
+                start()
+            End Using
+            ' the update check of a first start fails at the dead proxy before the proxy is put back
+            Assert.True(waitFor(Function() logText().Contains("could not update")))
+        Finally
+            Net.WebRequest.DefaultWebProxy = lProxy
+        End Try
 
         Assert.True(lWizardShown And App.isFirstTime And App.hasConfigFile)
         Assert.Equal(App.getAppVersion, App.getProperty("version", ""))
