@@ -26,6 +26,7 @@ Public Class StartupTests
 
     Public Sub Dispose() Implements IDisposable.Dispose
         If gMain IsNot Nothing AndAlso Not gMain.IsDisposed Then gMain.Close()
+        NotificationManager.shuttingDown = False
         Using lKey As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\Quaritec\Solnenor")
             If gOldStatus Is Nothing Then lKey.DeleteValue("status", False) Else lKey.SetValue("status", gOldStatus)
         End Using
