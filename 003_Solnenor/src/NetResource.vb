@@ -409,6 +409,12 @@ Public Class NetResource
         End If
 
         lok = Me.removeAllVersions(lOldRemoteFullPath)
+        ' With versioning the mask above only matches the timestamped copies, so the file itself
+        ' is removed here.
+        If gDoVersioning And System.IO.File.Exists(lOldRemoteFullPath) Then
+            System.IO.File.Delete(lOldRemoteFullPath)
+            lok = BackupResult.processed
+        End If
 
         '----------------------------------------------------------------------------------------------------
         ' finished...

@@ -676,7 +676,7 @@ Partial Public Class TaskConfigurator
         End Try
     End Sub
 
-    Private Sub CheckBox1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbDoVersioning.CheckedChanged
+    Private Sub CheckBox1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbBuffered.CheckedChanged
         tbBufferDelay.Enabled = cbBuffered.Checked
     End Sub
 

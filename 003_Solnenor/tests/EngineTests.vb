@@ -1,0 +1,294 @@
+''' <summary>
+''' Points the app data folder (XDG_CONFIG_HOME under Mono) at one temp folder for the whole run.
+''' The task status Mono keeps in ~/.mono/registry cannot be moved, so each test removes its key.
+''' </summary>
+Public Class EngineFixture
+    Implements IDisposable
+    Public ReadOnly root As String = Path.Combine(Path.GetTempPath(), "solnenor-engine-" & Guid.NewGuid.ToString("N"))
+
+    Public Sub New()
+        Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Path.Combine(root, "appdata"))
+        Directory.CreateDirectory(App.getConfigPath)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Directory.Delete(root, True)
+        For Each lKey As String In {"Software\Quaritec\Tasks", "Software\Quaritec"}
+            Dim lReg As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey(lKey)
+            If lReg IsNot Nothing AndAlso lReg.SubKeyCount = 0 AndAlso lReg.ValueCount = 0 Then Microsoft.Win32.Registry.CurrentUser.DeleteSubKey(lKey, False)
+        Next
+    End Sub
+End Class
+
+Public Class EngineTests
+    Implements IClassFixture(Of EngineFixture), IDisposable
+
+    Private gName As String = "Engine " & Guid.NewGuid.ToString("N").Substring(0, 8)
+    Private gRoot, gSource, gTarget As String
+    Private gFcm As FileChangeMonitorV2
+
+    Public Sub New(ByVal aFixture As EngineFixture)
+        gRoot = Path.Combine(aFixture.root, gName)
+        gSource = Path.Combine(gRoot, "src")
+        gTarget = Path.Combine(gRoot, "tgt")
+        Directory.CreateDirectory(Path.Combine(gSource, "sub"))
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        If gFcm IsNot Nothing Then gFcm.shutdown(TaskConfiguration.ActionModes.Terminate, True)
+        IO.File.Delete(App.getConfigFile(gName))
+        IO.File.Delete(App.getFilterFile(gName))
+        If Directory.Exists(App.getBackLogPath(gName)) Then Directory.Delete(App.getBackLogPath(gName), True)
+        Microsoft.Win32.Registry.CurrentUser.DeleteSubKeyTree("Software\Quaritec\Tasks\" & gName, False)
+        Directory.Delete(gRoot, True)
+    End Sub
+
+    ''' <summary>
+    ''' Saves the task as the editor does (no delay, no validation, *.tmp excluded) and loads its
+    ''' monitor from the file, not yet started.
+    ''' </summary>
+    Private Function makeTask(Optional ByVal aSetup As Action(Of TaskConfiguration) = Nothing) As FileChangeMonitorV2
+        Dim lConfig As New TaskConfiguration(App.getConfigName(gName))
+        lConfig.target = New NetResource
+        lConfig.Type = "GENERAL"
+        lConfig.Name = gName
+        lConfig.SourcePath = App.formattedPath(gSource)
+        lConfig.TargetPath = App.formattedPath(gTarget)
+        lConfig.target.validationId = App.makeRandomString(24)
+        lConfig.target.doVersioning = False
+        lConfig.MustValidateTarget = False
+        lConfig.BackupDelay = 0
+        lConfig.BufferSize = 64
+        lConfig.eventFilter = TaskConfiguration.defaultEventFilter
+        If aSetup IsNot Nothing Then aSetup(lConfig)
+        lConfig.saveConfig(True)
+        IO.File.WriteAllText(App.getFilterFile(gName), "<filter><directory><name></name><include>*.*</include><exclude>*.tmp</exclude></directory></filter>")
+        gFcm = New FileChangeMonitorV2(App.getConfigName(gName))
+        Return gFcm
+    End Function
+
+    Private Function src(ByVal aRel As String, Optional ByVal aText As String = Nothing) As String
+        Dim lPath As String = Path.Combine(gSource, aRel)
+        If aText IsNot Nothing Then IO.File.WriteAllText(lPath, aText)
+        Return lPath
+    End Function
+
+    ''' <summary>
+    ''' Where a source file lands with the structure kept: the source path without its root.
+    ''' </summary>
+    Private Function kept(ByVal aRel As String) As String
+        Return Path.Combine(gTarget, gSource.TrimStart("/"c), aRel)
+    End Function
+
+    Private Shared Function readOrNothing(ByVal aPath As String) As String
+        If IO.File.Exists(aPath) Then Return IO.File.ReadAllText(aPath)
+        Return Nothing
+    End Function
+
+    Private Shared Sub waitFor(ByVal aCondition As Func(Of Boolean), ByVal aWhat As String)
+        Dim lUntil As Date = Now.AddSeconds(20)
+        While Not aCondition()
+            Assert.True(Now < lUntil, "Timed out waiting for " & aWhat)
+            Threading.Thread.Sleep(100)
+        End While
+    End Sub
+
+    <Fact>
+    Public Sub ContinuousBackupKeepsStructureAfterDelayAndFilter()
+        makeTask(Sub(c) c.BackupDelay = 2).start(TaskConfiguration.ActionModes.Automatic)
+        Assert.True(gFcm.running)
+        src("a.txt", "one")
+        src("b.tmp", "skip")
+        src("gone.txt", "stays")
+        waitFor(Function() gFcm.getNrOfQueuedFiles > 0, "the change to be queued")
+        Threading.Thread.Sleep(800)
+        Assert.False(IO.File.Exists(kept("a.txt")), "copied before the delay was over")
+        waitFor(Function() readOrNothing(kept("gone.txt")) = "stays", "gone.txt")
+        src("sub/c.txt", "c")
+        src("a.txt", "changed")
+        IO.File.Delete(src("gone.txt"))
+        src("last.txt", "last")
+        ' Requests are handled in order, so once last.txt is there the others were handled too.
+        waitFor(Function() IO.File.Exists(kept("last.txt")), "last.txt")
+        Assert.Equal("changed", readOrNothing(kept("a.txt")))
+        Assert.Equal("c", readOrNothing(kept("sub/c.txt")))
+        Assert.False(IO.File.Exists(kept("b.tmp")))
+        Assert.True(IO.File.Exists(kept("gone.txt")), "deleted though delete events are off")
+        Assert.True(gFcm.getLastFilesCopied.Contains(src("a.txt")))
+    End Sub
+
+    <Fact>
+    Public Sub VersioningKeepsTheSetNumberOfOlderCopies()
+        makeTask(Sub(c)
+                     c.BackupDelay = 1
+                     c.target.doVersioning = True
+                     c.target.nrOfVersions = 2
+                 End Sub).start(TaskConfiguration.ActionModes.Manual)
+        For lRun As Integer = 1 To 4
+            src("v.txt", "run" & lRun)
+            IO.File.SetLastWriteTime(src("v.txt"), New Date(2020, 1, 1, 10, lRun, 0))
+            Dim lRunText As String = "run" & lRun
+            waitFor(Function() readOrNothing(kept("v.txt")) = lRunText, lRunText)
+        Next
+        Dim lVersions() As String = Directory.GetFiles(Path.GetDirectoryName(kept("v.txt")), "v_*.txt")
+        Array.Sort(lVersions)
+        Assert.Equal({"v_20200101100200.txt", "v_20200101100300.txt"}, Array.ConvertAll(lVersions, Function(f) Path.GetFileName(f)))
+        Assert.Equal("run3", IO.File.ReadAllText(lVersions(1)))
+    End Sub
+
+    <Fact>
+    Public Sub RenamesAndDeletesAreMirroredWhenEnabled()
+        src("a.txt", "a")
+        src("d.txt", "d")
+        src("sub/c.txt", "c")
+        ' With versioning a delete must remove the file as well as its older copies.
+        makeTask(Sub(c)
+                     c.processDeleteEvents = True
+                     c.target.doVersioning = True
+                 End Sub)
+        gFcm.config.registerCopyAll(App.CopyMode.Full)
+        gFcm.start(TaskConfiguration.ActionModes.Manual)
+        waitFor(Function() IO.File.Exists(kept("sub/c.txt")) And IO.File.Exists(kept("a.txt")) And IO.File.Exists(kept("d.txt")), "the first copy")
+        IO.File.Move(src("a.txt"), src("b.txt"))
+        Directory.Move(src("sub"), src("sub2"))
+        IO.File.Delete(src("d.txt"))
+        waitFor(Function() IO.File.Exists(kept("b.txt")) And IO.File.Exists(kept("sub2/c.txt")) And Not IO.File.Exists(kept("d.txt")), "rename and delete")
+        waitFor(Function() Not IO.File.Exists(kept("a.txt")), "the old name to go")
+    End Sub
+
+    <Fact>
+    Public Sub UnvalidatedTargetGoesToBacklogAndReplaysByItselfOnceValidated()
+        makeTask(Sub(c)
+                     c.MustValidateTarget = True
+                     c.BufferingDelay = 1
+                 End Sub).start(TaskConfiguration.ActionModes.Automatic)
+        src("a.txt", "a")
+        waitFor(Function() gFcm.getNrOfBackLogFiles(True) = 1, "the backlog entry")
+        Dim lEntry As New BackLogFile
+        Assert.True(lEntry.loadBackLogByHash(gName, Directory.GetFiles(App.getBackLogPath(gName))(0)))
+        Assert.Equal(src("a.txt"), lEntry.backloggedFile)
+        Assert.Contains("not validated", lEntry.reasons)
+        Assert.False(IO.File.Exists(kept("a.txt")))
+        gFcm.ValidateManual()
+        Assert.True(IO.File.Exists(App.formattedPath(gTarget) & App.getValidationName(gName)))
+        waitFor(Function() readOrNothing(kept("a.txt")) = "a", "the replay")
+        Assert.Equal(0, gFcm.getNrOfBackLogFiles(True))
+    End Sub
+
+    <Fact>
+    Public Sub BacklogOnlyTaskGathersFilesUntilCleanup()
+        makeTask(Sub(c) c.StartMode = TaskConfiguration.StartModes.Backlog_Only).start(TaskConfiguration.ActionModes.Automatic)
+        src("a.txt", "a")
+        src("b.txt", "b")
+        waitFor(Function() gFcm.getNrOfBackLogFiles(True) = 2, "two backlog entries")
+        gFcm.CleanupBacklog()
+        Assert.Equal(0, gFcm.getNrOfBackLogFiles(False))
+        Assert.False(Directory.Exists(gTarget) AndAlso Directory.GetFiles(gTarget, "*", SearchOption.AllDirectories).Length > 0)
+    End Sub
+
+    <Fact>
+    Public Sub CopyAllFullThenDiffWithFlattenedStructure()
+        src("a.txt", "a")
+        src("x.tmp", "x")
+        src("sub/c.txt", "c")
+        makeTask(Sub(c) c.PreserveDirStruct = False)
+        ' A copy the editor asked for is registered and runs when the task starts.
+        gFcm.config.registerCopyAll(App.CopyMode.Full)
+        gFcm.start(TaskConfiguration.ActionModes.Manual)
+        Dim lA As String = Path.Combine(gTarget, "a.txt")
+        Dim lC As String = Path.Combine(gTarget, "sub", "c.txt")
+        waitFor(Function() IO.File.Exists(lA) And IO.File.Exists(lC), "the full copy")
+        waitFor(Function() App.getTaskStatus(gName, "") = "None", "the copy mode to be cleared")
+        Assert.False(IO.File.Exists(Path.Combine(gTarget, "x.tmp")))
+        IO.File.WriteAllText(lA, "stale")
+        IO.File.SetLastWriteTime(lA, Now.AddHours(-1))
+        IO.File.WriteAllText(lC, "newer backup")
+        IO.File.SetLastWriteTime(lC, Now.AddHours(1))
+        gFcm.startCopyAllThread(App.CopyMode.Diff)
+        waitFor(Function() readOrNothing(lA) = "a", "the diff copy")
+        Threading.Thread.Sleep(300)
+        Assert.Equal("newer backup", IO.File.ReadAllText(lC))
+    End Sub
+
+    <Fact>
+    Public Sub StartAndStopFollowStartModeAndKeepQueuedFiles()
+        Assert.False(makeTask(Sub(c)
+                                  c.StartMode = TaskConfiguration.StartModes.Manual
+                                  c.BackupDelay = 60
+                              End Sub).start(TaskConfiguration.ActionModes.Automatic))
+        Assert.False(gFcm.running)
+        Assert.True(gFcm.start(TaskConfiguration.ActionModes.Manual))
+        src("a.txt", "a")
+        waitFor(Function() gFcm.getNrOfQueuedFiles = 1, "the queued file")
+        Assert.True(gFcm.shutdown(TaskConfiguration.ActionModes.Manual, False))
+        Assert.False(gFcm.running)
+        Assert.Equal(1, gFcm.getNrOfBackLogFiles(True))
+        gFcm.restartFsmThread()
+        Assert.False(gFcm.running, "a manual stop was undone")
+        Directory.Delete(gSource, True)
+        Assert.False(gFcm.start(TaskConfiguration.ActionModes.Manual))
+    End Sub
+
+    <Fact>
+    Public Sub DeleteRemovesConfigFilterAndBacklogButKeepsTargetData()
+        makeTask().start(TaskConfiguration.ActionModes.Manual)
+        src("a.txt", "a")
+        waitFor(Function() IO.File.Exists(kept("a.txt")), "the backup")
+        Assert.True(IO.File.Exists(Path.Combine(App.getConfigPath, "Task " & gName & ".xml")))
+        Assert.True(IO.File.Exists(Path.Combine(App.getConfigPath, "Task " & gName & ".flx")))
+        Directory.CreateDirectory(App.getBackLogPath(gName))
+        Assert.True(gFcm.delete(True))
+        Assert.False(gFcm.running)
+        Assert.False(IO.File.Exists(App.getConfigFile(gName)))
+        Assert.False(IO.File.Exists(App.getFilterFile(gName)))
+        Assert.False(Directory.Exists(App.getBackLogPath(gName)))
+        Assert.True(IO.File.Exists(kept("a.txt")))
+    End Sub
+
+    <Fact>
+    Public Sub BacklogEntriesSaveLoadAndReplayOnRequest()
+        makeTask(Sub(c) c.target.doVersioning = True)
+        src("old.txt", "r")
+        gFcm.config.target.doUpload(src("old.txt"))
+        IO.File.Move(src("old.txt"), src("new.txt"))
+        src("u.txt", "u")
+        For Each lEntry As BackLogFile In {New BackLogFile With {.backloggedFile = src("new.txt"), .oldFile = src("old.txt"), .action = FileProperties.BackupAction.Rename},
+                                           New BackLogFile With {.backloggedFile = src("u.txt"), .action = FileProperties.BackupAction.Update}}
+            lEntry.save(gName, "first")
+            lEntry.save(gName, "second")
+        Next
+        Dim lLoaded As New BackLogFile
+        Assert.True(lLoaded.loadBackLogByHash(gName, BackLogFile.getHash(src("new.txt"))))
+        Assert.Equal({src("new.txt"), src("old.txt"), "Rename"}, {lLoaded.backloggedFile, lLoaded.oldFile, lLoaded.action.ToString})
+        Assert.Matches("^\S+ \S+ second\r\S+ \S+ first\r$", lLoaded.reasons)
+        gFcm.ProcessBacklogManual()
+        waitFor(Function() gFcm.getNrOfBackLogFiles(True) = 0, "the replay")
+        Assert.Equal("r", readOrNothing(kept("new.txt")))
+        Assert.Equal("u", readOrNothing(kept("u.txt")))
+        Assert.False(IO.File.Exists(kept("old.txt")))
+    End Sub
+
+    <Fact>
+    Public Sub RequestManagerMergesRepeatsAndCreateThenUpdateOnly()
+        Dim lManager As New RequestManager
+        lManager.addRequest("/a", "", FileProperties.BackupAction.Create)
+        lManager.addRequest("/a", "", FileProperties.BackupAction.Update)
+        lManager.addRequest("/a", "", FileProperties.BackupAction.Update)
+        Assert.Equal(1, lManager.validationsPending)
+        lManager.addRequest("/a", "", FileProperties.BackupAction.Delete)
+        lManager.addRequest("/a", "", FileProperties.BackupAction.Update)
+        Assert.Equal(3, lManager.validationsPending)
+    End Sub
+
+    <Fact>
+    Public Sub FilterMatchesPerFolderWithExcludesFirst()
+        makeTask()
+        IO.File.WriteAllText(App.getFilterFile(gName), "<filter><directory><name></name><include>*.*</include><exclude>*.tmp</exclude></directory>" &
+                             "<directory><name>sub</name><include>*.doc</include><exclude>*.*</exclude></directory></filter>")
+        Assert.True(gFcm.config.loadFilters())
+        Assert.True(gFcm.config.Filter.match(src("a.txt")))
+        Assert.False(gFcm.config.Filter.match(src("a.tmp")))
+        Assert.True(gFcm.config.Filter.match(src("sub/b.doc")))
+        Assert.False(gFcm.config.Filter.match(src("sub/b.txt")))
+    End Sub
+End Class
