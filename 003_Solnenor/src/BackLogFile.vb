@@ -59,8 +59,10 @@ Public Class BackLogFile
         addElement(lXmlBackLog, lRootNode, "File", backloggedFile)
         addElement(lXmlBackLog, lRootNode, "OldFile", oldFile)
         addElement(lXmlBackLog, lRootNode, "Action", action.ToString)
-        For Each lReason As String In reasons.Split(New Char() {vbCr}, StringSplitOptions.RemoveEmptyEntries)
-            addElement(lXmlBackLog, lRootNode, "Reason", lReason)
+        ' Only the newest 20 are kept, as a replay adds one each time the target is still away.
+        Dim lReasons() As String = reasons.Split(New Char() {vbCr}, StringSplitOptions.RemoveEmptyEntries)
+        For lIndex As Integer = 0 To Math.Min(lReasons.Length, 20) - 1
+            addElement(lXmlBackLog, lRootNode, "Reason", lReasons(lIndex))
         Next
         lXmlBackLog.AppendChild(lRootNode)
         lXmlBackLog.Save(App.getBackLogPath(aTaskName) & getHash(backloggedFile))

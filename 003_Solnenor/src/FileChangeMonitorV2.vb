@@ -18,7 +18,6 @@ Public Class FileChangeMonitorV2
     Private gWatcher As IO.FileSystemWatcher = Nothing
     Private gRequests As RequestManager = Nothing
     Private gWorker As Threading.Thread = Nothing
-    Private gCopyAllThread As Threading.Thread = Nothing
     Private gTimer As Threading.Timer = Nothing
     Private gTargetLock As New Object
     Private gHistory As New ArrayList
@@ -59,8 +58,8 @@ Public Class FileChangeMonitorV2
 #Region "Start and stop"
 
     ''' <summary>
-    ''' An Automatic start honours the StartMode of the task; a Manual start always starts. Returns
-    ''' False when the task stays stopped.
+    ''' An Automatic start or a Restart honours the StartMode of the task; a Manual start always
+    ''' starts. Returns False when the task stays stopped.
     ''' </summary>
     Public Function start(ByVal pMode As TaskConfiguration.ActionModes) As Boolean
         If gRunning Then Return True
@@ -70,7 +69,7 @@ Public Class FileChangeMonitorV2
         End If
         gManualStop = False
         gBacklogOnly = False
-        If pMode = TaskConfiguration.ActionModes.Automatic Then
+        If pMode <> TaskConfiguration.ActionModes.Manual Then
             If config.StartMode = TaskConfiguration.StartModes.Manual Then
                 setStatus("Stopped (manual start)", 2)
                 Return False
@@ -131,12 +130,13 @@ Public Class FileChangeMonitorV2
 
     ''' <summary>
     ''' Stops watcher, worker, timer and RequestManager; what was still queued goes to the backlog.
-    ''' A Manual stop is remembered so that restartFsmThread leaves the task alone. With
+    ''' A Manual or Requested stop is remembered so that restartFsmThread leaves the task alone. With
     ''' pTerminateApp no UI work is done.
     ''' </summary>
     Public Function shutdown(ByVal pMode As TaskConfiguration.ActionModes, ByVal pTerminateApp As Boolean) As Boolean
         gTerminating = pTerminateApp
-        If pMode = TaskConfiguration.ActionModes.Manual Then gManualStop = True
+        ' Requested is used when the task is reloaded or deleted; that monitor must not come back.
+        If pMode = TaskConfiguration.ActionModes.Manual Or pMode = TaskConfiguration.ActionModes.Requested Then gManualStop = True
         gCopyMode = App.CopyMode.None
         If Not gRunning Then Return True
         gRunning = False
@@ -158,6 +158,9 @@ Public Class FileChangeMonitorV2
         For Each lRequest As BackUpRequest In lPending
             addToBacklog(lRequest, "The task was stopped before the file was backed up.")
         Next
+        SyncLock gTargetLock
+            config.target.disconnect()
+        End SyncLock
 
         setStatus("Stopped", 2)
         Return True
@@ -275,11 +278,15 @@ Public Class FileChangeMonitorV2
                         lResult = lTarget.doRemove(pRequest.processPath)
                     Case FileProperties.BackupAction.Rename
                         If IO.Directory.Exists(pRequest.processPath) Then Return uploadFolder(pRequest)
-                        lResult = lTarget.doRename(pRequest.processPathOld, pRequest.processPath)
-                        ' With versioning the moved file becomes a version of the new name, and
-                        ' targets without rename report notprocessed: the file itself is uploaded.
-                        If lResult <> Enums.BackupResult.processed OrElse Not IO.File.Exists(lTarget.targetFileName(pRequest.processPath)) Then
-                            lResult = lTarget.doUpload(pRequest.processPath)
+                        ' doRename needs the new file, which may be renamed again or gone by now.
+                        lResult = Enums.BackupResult.notfound
+                        If IO.File.Exists(pRequest.processPath) Then
+                            lResult = lTarget.doRename(pRequest.processPathOld, pRequest.processPath)
+                            ' With versioning the moved file becomes a version of the new name, and
+                            ' targets without rename report notprocessed: the file is uploaded.
+                            If lResult <> Enums.BackupResult.processed OrElse Not IO.File.Exists(lTarget.targetFileName(pRequest.processPath)) Then
+                                lResult = lTarget.doUpload(pRequest.processPath)
+                            End If
                         End If
                     Case Else
                         lResult = lTarget.doUpload(pRequest.processPath)
@@ -429,15 +436,16 @@ Public Class FileChangeMonitorV2
 #Region "Copy all"
 
     ''' <summary>
-    ''' Full and Diff start a copy of the whole source on its own thread, unless one is running.
+    ''' Full and Diff start a copy of the whole source on its own thread, unless one is running;
+    ''' gCopyMode is None only while no copy runs.
     ''' </summary>
     Public Sub startCopyAllThread(ByVal pMode As App.CopyMode)
         If pMode <> App.CopyMode.Full And pMode <> App.CopyMode.Diff Then Exit Sub
-        If gCopyAllThread IsNot Nothing AndAlso gCopyAllThread.IsAlive Then Exit Sub
+        If gCopyMode <> App.CopyMode.None Then Exit Sub
         gCopyMode = pMode
-        gCopyAllThread = New Threading.Thread(AddressOf processCopyAll)
-        gCopyAllThread.IsBackground = True
-        gCopyAllThread.Start()
+        Dim lThread As New Threading.Thread(AddressOf processCopyAll)
+        lThread.IsBackground = True
+        lThread.Start()
     End Sub
 
     Public Sub CopyAllManual()

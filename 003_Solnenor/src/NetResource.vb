@@ -140,6 +140,8 @@ Public Class NetResource
                         ' time before the copy overwrites it. Reversing these steps would lose the
                         ' previous version.
                         Dim lVersionedName As String = Me.getVersionedTargetName(lRemoteFullPath, lTargetFile.LastWriteTime)
+                        ' A version with the same second in its name is replaced, as MoveTo refuses it.
+                        If System.IO.File.Exists(lVersionedName) Then System.IO.File.Delete(lVersionedName)
                         Me.renameTarget(lTargetFile, lVersionedName)
                         Me.removeOldVersions(lRemoteFullPath)
                     End If

@@ -173,6 +173,9 @@ Public Class RequestManager
                 Else
                     lLastProcessed = "while"
 
+                    ' The watcher adds and the worker takes while this moves requests, so all three
+                    ' lock this manager.
+                    SyncLock Me
                     While gBckEval.Count > 0
                         Dim i As Integer = gBckEval.Count - 1
                         lLastProcessed = "ctype"
@@ -191,6 +194,7 @@ Public Class RequestManager
                             Threading.Thread.Sleep(2500)
                         End If
                     End While
+                    End SyncLock
                 End If
             Catch ex As Exception
                 ' After stopManager, the abort lands here with gRunning False, so no failure is

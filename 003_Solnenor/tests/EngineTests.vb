@@ -67,6 +67,14 @@ Public Class EngineTests
         Return gFcm
     End Function
 
+    ''' <summary>
+    ''' Mono's watcher can miss a change made at once after it starts, so the tests give it a moment.
+    ''' </summary>
+    Private Function startWatching(ByVal aMode As TaskConfiguration.ActionModes) As Boolean
+        startWatching = gFcm.start(aMode)
+        Threading.Thread.Sleep(500)
+    End Function
+
     Private Function src(ByVal aRel As String, Optional ByVal aText As String = Nothing) As String
         Dim lPath As String = Path.Combine(gSource, aRel)
         If aText IsNot Nothing Then IO.File.WriteAllText(lPath, aText)
@@ -80,9 +88,15 @@ Public Class EngineTests
         Return Path.Combine(gTarget, gSource.TrimStart("/"c), aRel)
     End Function
 
+    ''' <summary>
+    ''' Nothing while the file is missing or still being written by the engine.
+    ''' </summary>
     Private Shared Function readOrNothing(ByVal aPath As String) As String
-        If IO.File.Exists(aPath) Then Return IO.File.ReadAllText(aPath)
-        Return Nothing
+        Try
+            Return IO.File.ReadAllText(aPath)
+        Catch ex As IOException
+            Return Nothing
+        End Try
     End Function
 
     Private Shared Sub waitFor(ByVal aCondition As Func(Of Boolean), ByVal aWhat As String)
@@ -95,7 +109,8 @@ Public Class EngineTests
 
     <Fact>
     Public Sub ContinuousBackupKeepsStructureAfterDelayAndFilter()
-        makeTask(Sub(c) c.BackupDelay = 2).start(TaskConfiguration.ActionModes.Automatic)
+        makeTask(Sub(c) c.BackupDelay = 2)
+        startWatching(TaskConfiguration.ActionModes.Automatic)
         Assert.True(gFcm.running)
         src("a.txt", "one")
         src("b.tmp", "skip")
@@ -123,7 +138,8 @@ Public Class EngineTests
                      c.BackupDelay = 1
                      c.target.doVersioning = True
                      c.target.nrOfVersions = 2
-                 End Sub).start(TaskConfiguration.ActionModes.Manual)
+                 End Sub)
+        startWatching(TaskConfiguration.ActionModes.Manual)
         For lRun As Integer = 1 To 4
             src("v.txt", "run" & lRun)
             IO.File.SetLastWriteTime(src("v.txt"), New Date(2020, 1, 1, 10, lRun, 0))
@@ -147,7 +163,7 @@ Public Class EngineTests
                      c.target.doVersioning = True
                  End Sub)
         gFcm.config.registerCopyAll(App.CopyMode.Full)
-        gFcm.start(TaskConfiguration.ActionModes.Manual)
+        startWatching(TaskConfiguration.ActionModes.Manual)
         waitFor(Function() IO.File.Exists(kept("sub/c.txt")) And IO.File.Exists(kept("a.txt")) And IO.File.Exists(kept("d.txt")), "the first copy")
         IO.File.Move(src("a.txt"), src("b.txt"))
         Directory.Move(src("sub"), src("sub2"))
@@ -161,7 +177,8 @@ Public Class EngineTests
         makeTask(Sub(c)
                      c.MustValidateTarget = True
                      c.BufferingDelay = 1
-                 End Sub).start(TaskConfiguration.ActionModes.Automatic)
+                 End Sub)
+        startWatching(TaskConfiguration.ActionModes.Automatic)
         src("a.txt", "a")
         waitFor(Function() gFcm.getNrOfBackLogFiles(True) = 1, "the backlog entry")
         Dim lEntry As New BackLogFile
@@ -177,7 +194,8 @@ Public Class EngineTests
 
     <Fact>
     Public Sub BacklogOnlyTaskGathersFilesUntilCleanup()
-        makeTask(Sub(c) c.StartMode = TaskConfiguration.StartModes.Backlog_Only).start(TaskConfiguration.ActionModes.Automatic)
+        makeTask(Sub(c) c.StartMode = TaskConfiguration.StartModes.Backlog_Only)
+        startWatching(TaskConfiguration.ActionModes.Automatic)
         src("a.txt", "a")
         src("b.txt", "b")
         waitFor(Function() gFcm.getNrOfBackLogFiles(True) = 2, "two backlog entries")
@@ -197,8 +215,8 @@ Public Class EngineTests
         gFcm.start(TaskConfiguration.ActionModes.Manual)
         Dim lA As String = Path.Combine(gTarget, "a.txt")
         Dim lC As String = Path.Combine(gTarget, "sub", "c.txt")
-        waitFor(Function() IO.File.Exists(lA) And IO.File.Exists(lC), "the full copy")
-        waitFor(Function() App.getTaskStatus(gName, "") = "None", "the copy mode to be cleared")
+        waitFor(Function() App.getTaskStatus(gName, "") = "None" And gFcm.visualizer.SubItems(2).Text = "Running", "the full copy to end")
+        Assert.True(IO.File.Exists(lA) And IO.File.Exists(lC))
         Assert.False(IO.File.Exists(Path.Combine(gTarget, "x.tmp")))
         IO.File.WriteAllText(lA, "stale")
         IO.File.SetLastWriteTime(lA, Now.AddHours(-1))
@@ -217,12 +235,16 @@ Public Class EngineTests
                                   c.BackupDelay = 60
                               End Sub).start(TaskConfiguration.ActionModes.Automatic))
         Assert.False(gFcm.running)
-        Assert.True(gFcm.start(TaskConfiguration.ActionModes.Manual))
+        Assert.True(startWatching(TaskConfiguration.ActionModes.Manual))
         src("a.txt", "a")
-        waitFor(Function() gFcm.getNrOfQueuedFiles = 1, "the queued file")
+        ' Mono may report Changed before Created, which queues the file twice.
+        waitFor(Function() gFcm.getNrOfQueuedFiles > 0, "the queued file")
+        Assert.Equal({gName, "Running", CStr(gFcm.getNrOfQueuedFiles), "0"}, {gFcm.visualizer.SubItems(1).Text, gFcm.visualizer.SubItems(2).Text, gFcm.visualizer.SubItems(3).Text, gFcm.visualizer.SubItems(4).Text})
         Assert.True(gFcm.shutdown(TaskConfiguration.ActionModes.Manual, False))
         Assert.False(gFcm.running)
         Assert.Equal(1, gFcm.getNrOfBackLogFiles(True))
+        Assert.Equal({"Stopped", "0", "1"}, {gFcm.visualizer.SubItems(2).Text, gFcm.visualizer.SubItems(3).Text, gFcm.visualizer.SubItems(4).Text})
+        Assert.Equal(2, gFcm.visualizer.ImageIndex)
         gFcm.restartFsmThread()
         Assert.False(gFcm.running, "a manual stop was undone")
         Directory.Delete(gSource, True)
@@ -231,7 +253,8 @@ Public Class EngineTests
 
     <Fact>
     Public Sub DeleteRemovesConfigFilterAndBacklogButKeepsTargetData()
-        makeTask().start(TaskConfiguration.ActionModes.Manual)
+        makeTask()
+        startWatching(TaskConfiguration.ActionModes.Manual)
         src("a.txt", "a")
         waitFor(Function() IO.File.Exists(kept("a.txt")), "the backup")
         Assert.True(IO.File.Exists(Path.Combine(App.getConfigPath, "Task " & gName & ".xml")))
