@@ -5,6 +5,7 @@
 Public Class EngineFixture
     Implements IDisposable
     Public ReadOnly root As String = Path.Combine(Path.GetTempPath(), "solnenor-engine-" & Guid.NewGuid.ToString("N"))
+    Private ReadOnly gOldConfigHome As String = Environment.GetEnvironmentVariable("XDG_CONFIG_HOME")
 
     Public Sub New()
         Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Path.Combine(root, "appdata"))
@@ -12,6 +13,7 @@ Public Class EngineFixture
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
+        Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", gOldConfigHome)
         Directory.Delete(root, True)
         For Each lKey As String In {"Software\Quaritec\Tasks", "Software\Quaritec"}
             Dim lReg As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey(lKey)
@@ -48,6 +50,12 @@ Public Class EngineTests
     ''' monitor from the file, not yet started.
     ''' </summary>
     Private Function makeTask(Optional ByVal aSetup As Action(Of TaskConfiguration) = Nothing) As FileChangeMonitorV2
+        saveTask(aSetup)
+        gFcm = New FileChangeMonitorV2(App.getConfigName(gName))
+        Return gFcm
+    End Function
+
+    Private Sub saveTask(ByVal aSetup As Action(Of TaskConfiguration))
         Dim lConfig As New TaskConfiguration(App.getConfigName(gName))
         lConfig.target = New NetResource
         lConfig.Type = "GENERAL"
@@ -63,9 +71,7 @@ Public Class EngineTests
         If aSetup IsNot Nothing Then aSetup(lConfig)
         lConfig.saveConfig(True)
         IO.File.WriteAllText(App.getFilterFile(gName), "<filter><directory><name></name><include>*.*</include><exclude>*.tmp</exclude></directory></filter>")
-        gFcm = New FileChangeMonitorV2(App.getConfigName(gName))
-        Return gFcm
-    End Function
+    End Sub
 
     ''' <summary>
     ''' Mono's watcher can miss a change made at once after it starts, so the tests give it a moment.
@@ -99,11 +105,15 @@ Public Class EngineTests
         End Try
     End Function
 
+    ''' <summary>
+    ''' Pumps messages meanwhile, so rows of a shown task list get their updates.
+    ''' </summary>
     Private Shared Sub waitFor(ByVal aCondition As Func(Of Boolean), ByVal aWhat As String)
         Dim lUntil As Date = Now.AddSeconds(20)
         While Not aCondition()
             Assert.True(Now < lUntil, "Timed out waiting for " & aWhat)
-            Threading.Thread.Sleep(100)
+            Application.DoEvents()
+            Threading.Thread.Sleep(50)
         End While
     End Sub
 
@@ -289,6 +299,57 @@ Public Class EngineTests
         Assert.Equal("r", readOrNothing(kept("new.txt")))
         Assert.Equal("u", readOrNothing(kept("u.txt")))
         Assert.False(IO.File.Exists(kept("old.txt")))
+    End Sub
+
+    <Fact>
+    Public Sub TaskListShowsStopsStartsAndDeletesTheTask()
+        saveTask(Sub(c) c.groupName = "My Tasks")
+        App.appIcon = New NotifyIcon
+        Using lForm As New Form, lManager As New TaskManager
+            lForm.Controls.Add(lManager)
+            lForm.Show()
+            ' As the editor does after Save.
+            gFcm = lManager.loadTask(App.getConfigFile(gName), False)
+            Dim lList As ListView = CType(lManager.Controls.Find("lvTasks", True)(0), ListView)
+            Dim lRow As ListViewItem = lList.Items(0)
+            Assert.Same(gFcm, lRow.Tag)
+            Assert.Equal(TaskGroupManager.DefaultGroup.label, lRow.Group.Header)
+            lRow.Selected = True
+            src("a.txt", "a")
+            waitFor(Function() IO.File.Exists(kept("a.txt")) And lRow.SubItems(2).Text = "Running", "the backup")
+            ' The tray tooltip follows the selected task.
+            waitFor(Function() App.appIcon.Text = gName & "  Queued:  0  Backlog: 0", "the tooltip")
+            lManager.stopStartSelectedTask("invert")
+            Assert.Equal({"False", "Stopped", "2"}, {CStr(gFcm.running), lRow.SubItems(2).Text, CStr(lRow.ImageIndex)})
+            lManager.stopStartSelectedTask("invert")
+            Assert.True(gFcm.running)
+            lManager.DeleteTask(False)
+            Assert.Equal(0, lList.Items.Count)
+            Assert.False(gFcm.running)
+            Assert.False(IO.File.Exists(App.getConfigFile(gName)))
+        End Using
+        App.appIcon.Dispose()
+        App.appIcon = Nothing
+    End Sub
+
+    <Fact>
+    Public Sub EditedTaskRestartsWithItsNewSettings()
+        saveTask(Nothing)
+        Using lManager As New TaskManager
+            Dim lOld As FileChangeMonitorV2 = lManager.loadTask(App.getConfigFile(gName), False)
+            ' The editor changes the config of the selected task, saves it and reloads the task.
+            lOld.config.PreserveDirStruct = False
+            lOld.config.saveConfig(True)
+            lManager.reloadTask(lOld.config)
+            Dim lList As ListView = CType(lManager.Controls.Find("lvTasks", True)(0), ListView)
+            gFcm = CType(lList.Items(0).Tag, FileChangeMonitorV2)
+            Assert.Equal(1, lList.Items.Count)
+            Assert.NotSame(lOld, gFcm)
+            Assert.False(lOld.running)
+            Threading.Thread.Sleep(500)
+            src("a.txt", "a")
+            waitFor(Function() IO.File.Exists(Path.Combine(gTarget, "a.txt")), "the flat backup")
+        End Using
     End Sub
 
     <Fact>
