@@ -352,6 +352,36 @@ Public Class EngineTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' Against the FTP server .ci/test starts (127.0.0.1:2121, user U, password P, root FTP_ROOT).
+    ''' </summary>
+    <Fact>
+    Public Sub FtpTaskConnectsWhenNeededAndDisconnectsOnStop()
+        Dim lFolder As String = "engine-" & Guid.NewGuid.ToString("N")
+        saveTask(Sub(c)
+                     c.Type = "FTP"
+                     c.TargetPath = "/" & lFolder & "/"
+                     c.PreserveDirStruct = False
+                     c.target.remoteAddress = "127.0.0.1"
+                     c.target.port = 2121
+                     c.target.crypdUser = Encryption.Encrypt("U", App.ekey1)
+                     c.target.crypdPassWord = Encryption.Encrypt("P", App.ekey1)
+                 End Sub)
+        gFcm = New FileChangeMonitorV2(App.getConfigName(gName))
+        Dim lStored As String = Path.Combine(Environment.GetEnvironmentVariable("FTP_ROOT"), lFolder)
+        Try
+            startWatching(TaskConfiguration.ActionModes.Manual)
+            Assert.False(gFcm.config.target.isConnected)
+            src("a.txt", "by ftp")
+            waitFor(Function() readOrNothing(Path.Combine(lStored, "a.txt")) = "by ftp", "the upload")
+            Assert.True(gFcm.config.target.isConnected)
+            gFcm.shutdown(TaskConfiguration.ActionModes.Manual, False)
+            Assert.False(gFcm.config.target.isConnected)
+        Finally
+            If Directory.Exists(lStored) Then Directory.Delete(lStored, True)
+        End Try
+    End Sub
+
     <Fact>
     Public Sub RequestManagerMergesRepeatsAndCreateThenUpdateOnly()
         Dim lManager As New RequestManager
