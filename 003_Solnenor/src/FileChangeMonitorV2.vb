@@ -255,13 +255,13 @@ Public Class FileChangeMonitorV2
         SyncLock gTargetLock
             Try
                 If Not lTarget.isAvailable(True) Then
-                    setStatus("Target not available", 3)
+                    If gRunning Then setStatus("Target not available", 3)
                     addToBacklog(pRequest, "The target is not available.")
                     config.notifyTargetUnavailable(False, pMode)
                     Return False
                 End If
                 If Not lTarget.isValid(True) Then
-                    setStatus("Target not validated", 3)
+                    If gRunning Then setStatus("Target not validated", 3)
                     addToBacklog(pRequest, "The target is not validated.")
                     config.notifyTargetNotValid(False, pMode)
                     Return False
@@ -552,6 +552,8 @@ Public Class FileChangeMonitorV2
     ''' The count is kept in config.nrOfBacklogFiles; -1 there, or pRecount, counts the files again.
     ''' </summary>
     Public Function getNrOfBackLogFiles(ByVal pRecount As Boolean) As Integer
+        ' A config that did not load may have no name, and so no backlog folder.
+        If Not config.loaded Then Return 0
         If pRecount Or config.nrOfBacklogFiles < 0 Then
             Dim lPath As String = App.getBackLogPath(config.Name)
             If IO.Directory.Exists(lPath) Then

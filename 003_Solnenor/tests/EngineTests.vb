@@ -259,6 +259,10 @@ Public Class EngineTests
         Assert.False(gFcm.running, "a manual stop was undone")
         Directory.Delete(gSource, True)
         Assert.False(gFcm.start(TaskConfiguration.ActionModes.Manual))
+        ' A config file that cannot be read leaves its task stopped without failing the list.
+        IO.File.WriteAllText(App.getConfigFile(gName & "x"), "not xml")
+        Assert.False(New FileChangeMonitorV2(App.getConfigName(gName & "x")).start(TaskConfiguration.ActionModes.Automatic))
+        IO.File.Delete(App.getConfigFile(gName & "x"))
     End Sub
 
     <Fact>
