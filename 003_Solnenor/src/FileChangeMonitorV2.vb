@@ -289,6 +289,8 @@ Public Class FileChangeMonitorV2
                             End If
                         End If
                     Case Else
+                        ' Mono's watcher misses files made in a new folder before it watches it.
+                                                                                                If pRequest.processAction = FileProperties.BackupAction.Create AndAlso IO.Directory.Exists(pRequest.processPath) Then Return uploadFolder(pRequest)
                         lResult = lTarget.doUpload(pRequest.processPath)
                 End Select
 
