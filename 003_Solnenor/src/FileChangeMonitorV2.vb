@@ -272,12 +272,15 @@ Public Class FileChangeMonitorV2
                 End If
 
                 lTarget.lastError = ""
+                ' A renamed folder brings no events for its files, and Mono's watcher misses files
+                ' made in a new folder before it watches it: the folder is backed up whole.
+                If (pRequest.processAction = FileProperties.BackupAction.Rename Or pRequest.processAction = FileProperties.BackupAction.Create) _
+                    AndAlso IO.Directory.Exists(pRequest.processPath) Then Return uploadFolder(pRequest)
                 Dim lResult As Enums.BackupResult
                 Select Case pRequest.processAction
                     Case FileProperties.BackupAction.Delete
                         lResult = lTarget.doRemove(pRequest.processPath)
                     Case FileProperties.BackupAction.Rename
-                        If IO.Directory.Exists(pRequest.processPath) Then Return uploadFolder(pRequest)
                         ' doRename needs the new file, which may be renamed again or gone by now.
                         lResult = Enums.BackupResult.notfound
                         If IO.File.Exists(pRequest.processPath) Then
@@ -289,8 +292,6 @@ Public Class FileChangeMonitorV2
                             End If
                         End If
                     Case Else
-                        ' Mono's watcher misses files made in a new folder before it watches it.
-                                                                                                If pRequest.processAction = FileProperties.BackupAction.Create AndAlso IO.Directory.Exists(pRequest.processPath) Then Return uploadFolder(pRequest)
                         lResult = lTarget.doUpload(pRequest.processPath)
                 End Select
 
@@ -316,8 +317,8 @@ Public Class FileChangeMonitorV2
     End Function
 
     ''' <summary>
-    ''' A renamed folder brings no events for its files, so each of them is backed up under the new
-    ''' name. Only called from processRequest, inside gTargetLock.
+    ''' Backs up each file of a renamed or new folder. Only called from processRequest, inside
+    ''' gTargetLock.
     ''' </summary>
     Private Function uploadFolder(ByVal pRequest As BackUpRequest) As Boolean
         For Each lFile As String In IO.Directory.GetFiles(pRequest.processPath, config.BaseFilter, IO.SearchOption.AllDirectories)
