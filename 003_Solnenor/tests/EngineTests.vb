@@ -109,12 +109,7 @@ Public Class EngineTests
     ''' Pumps messages meanwhile, so rows of a shown task list get their updates.
     ''' </summary>
     Private Shared Sub waitFor(ByVal aCondition As Func(Of Boolean), ByVal aWhat As String)
-        Dim lUntil As Date = Now.AddSeconds(20)
-        While Not aCondition()
-            Assert.True(Now < lUntil, "Timed out waiting for " & aWhat)
-            Application.DoEvents()
-            Threading.Thread.Sleep(50)
-        End While
+        Assert.True(TestHost.waitFor(aCondition), "Timed out waiting for " & aWhat)
     End Sub
 
     <Fact>

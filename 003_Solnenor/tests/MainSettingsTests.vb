@@ -13,17 +13,6 @@ Public Class MainSettingsTests
         GetType(MainSettings).GetMethod(aHandler, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(gSettings, {Nothing, EventArgs.Empty})
     End Sub
 
-    Private Shared Function throughDeadProxy(ByVal aAction As Action) As String
-        Dim lProxy As Net.IWebProxy = Net.WebRequest.DefaultWebProxy
-        Net.WebRequest.DefaultWebProxy = New Net.WebProxy("http://127.0.0.1:9")
-        Try
-            aAction()
-        Finally
-            Net.WebRequest.DefaultWebProxy = lProxy
-        End Try
-        Return String.Join(vbLf, NotificationManager.getLastMessages().ToArray())
-    End Function
-
     <Fact>
     Public Sub SendLogFileUploadsTheLogAndReportsAFailure()
         Dim lLog As String = Path.Combine(Path.GetTempPath(), "errlog.log")
@@ -33,7 +22,8 @@ Public Class MainSettingsTests
         Dim lReceived As String = Path.Combine(Environment.GetEnvironmentVariable("VENDOR_STATE"), "upload", "errlog.log")
         Assert.Equal(IO.File.ReadAllText(lLog), IO.File.ReadAllText(lReceived))
 
-        Assert.Contains("Could not upload the log file", throughDeadProxy(Sub() click("btUpload_Click")))
+        TestHost.throughDeadProxy(Sub() click("btUpload_Click"))
+        Assert.Contains("Could not upload the log file", String.Join(vbLf, NotificationManager.getLastMessages().ToArray()))
     End Sub
 
     <Fact>

@@ -49,15 +49,6 @@ Public Class StartupTests
         Application.DoEvents()
     End Sub
 
-    Private Shared Function waitFor(ByVal aCondition As Func(Of Boolean), Optional ByVal aSeconds As Integer = 20) As Boolean
-        Dim lEnd As DateTime = Now.AddSeconds(aSeconds)
-        While Not aCondition() And Now < lEnd
-            Application.DoEvents()
-            Threading.Thread.Sleep(20)
-        End While
-        Return aCondition()
-    End Function
-
     Private Shared Function shownForm(ByVal aTypeName As String, Optional ByVal aText As String = Nothing) As Form
         For Each lForm As Form In Application.OpenForms
             If lForm.GetType.Name = aTypeName AndAlso lForm.Visible AndAlso (aText Is Nothing OrElse lForm.Text = aText) Then Return lForm
@@ -80,23 +71,19 @@ Public Class StartupTests
 
     <Fact>
     Public Sub FirstStartShowsTheWizardStoresTheVersionAndCloseRecordsACleanEnd()
-        Dim lProxy As Net.IWebProxy = Net.WebRequest.DefaultWebProxy
-        Net.WebRequest.DefaultWebProxy = New Net.WebProxy("http://127.0.0.1:9")
         Dim lWizardShown As Boolean = False
-        Try
-            Using lTimer As New Timer With {.Interval = 50}
-                AddHandler lTimer.Tick, Sub()
-                                            Dim lWizard As Form = shownForm("Wizard_FirstTime")
-                                            If lWizard IsNot Nothing Then lWizardShown = True : lWizard.Close()
-                                        End Sub
-                lTimer.Start()
-                start()
-            End Using
-            ' the update check of a first start fails at the dead proxy before the proxy is put back
-            Assert.True(waitFor(Function() logText().Contains("could not update")))
-        Finally
-            Net.WebRequest.DefaultWebProxy = lProxy
-        End Try
+        TestHost.throughDeadProxy(Sub()
+                                      Using lTimer As New Timer With {.Interval = 50}
+                                          AddHandler lTimer.Tick, Sub()
+                                                                      Dim lWizard As Form = shownForm("Wizard_FirstTime")
+                                                                      If lWizard IsNot Nothing Then lWizardShown = True : lWizard.Close()
+                                                                  End Sub
+                                          lTimer.Start()
+                                          start()
+                                      End Using
+                                      ' the update check of a first start fails at the dead proxy before the proxy is put back
+                                      Assert.True(TestHost.waitFor(Function() logText().Contains("could not update")))
+                                  End Sub)
 
         Assert.True(lWizardShown And App.isFirstTime And App.hasConfigFile)
         Assert.Equal(App.getAppVersion, App.getProperty("version", ""))
@@ -135,10 +122,10 @@ Public Class StartupTests
         start()
         Dim lForm As New RequestForm
         NotificationManager.NotifyRequest("Probe", "Click to open", New NotificationRequest(NotificationRequest.NotifyType.Request, lForm, Nothing))
-        Assert.True(waitFor(Function() shownForm("BalloonWindow", "Click to open") IsNot Nothing, 30))
+        Assert.True(TestHost.waitFor(Function() shownForm("BalloonWindow", "Click to open") IsNot Nothing, 30))
         GetType(Control).GetMethod("OnMouseDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(
             shownForm("BalloonWindow", "Click to open"), New Object() {New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)})
-        Assert.True(waitFor(Function() lForm.Visible))
+        Assert.True(TestHost.waitFor(Function() lForm.Visible))
         lForm.Close()
     End Sub
 

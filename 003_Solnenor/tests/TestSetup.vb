@@ -70,4 +70,25 @@ Friend Module TestHost
         AppDomain.CurrentDomain.ExecuteAssembly(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "HostSetup.exe"))
         gDone = True
     End Sub
+
+    ''' <summary>Runs aAction with every web request going to a port where nothing listens.</summary>
+    Public Sub throughDeadProxy(ByVal aAction As Action)
+        Dim lProxy As Net.IWebProxy = Net.WebRequest.DefaultWebProxy
+        Net.WebRequest.DefaultWebProxy = New Net.WebProxy("http://127.0.0.1:9")
+        Try
+            aAction()
+        Finally
+            Net.WebRequest.DefaultWebProxy = lProxy
+        End Try
+    End Sub
+
+    ''' <summary>Pumps messages until aCondition holds or aSeconds pass; returns aCondition.</summary>
+    Public Function waitFor(ByVal aCondition As Func(Of Boolean), Optional ByVal aSeconds As Integer = 20) As Boolean
+        Dim lEnd As DateTime = Now.AddSeconds(aSeconds)
+        While Not aCondition() And Now < lEnd
+            Application.DoEvents()
+            Threading.Thread.Sleep(50)
+        End While
+        Return aCondition()
+    End Function
 End Module

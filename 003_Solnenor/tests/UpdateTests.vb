@@ -32,25 +32,18 @@ Public Class UpdateTests
         Using lBoxes As New DialogAnswerer(DialogResult.Yes)
             Assert.Equal(Updater.UpdateStatus.OutOfDate, New Updater().AutoUpdate("", UpdateServer, False))
         End Using
-        Dim lEnd As DateTime = Now.AddSeconds(30)
-        While Not IO.File.Exists(lRecord) And Now < lEnd
-            Threading.Thread.Sleep(100)
-        End While
+        TestHost.waitFor(Function() IO.File.Exists(lRecord), 30)
         Assert.Contains(App.getAppName, IO.File.ReadAllText(lRecord))
     End Sub
 
     <Fact>
     Public Sub UnreachableServerIsLoggedAndShown()
-        Dim lProxy As Net.IWebProxy = Net.WebRequest.DefaultWebProxy
-        Net.WebRequest.DefaultWebProxy = New Net.WebProxy("http://127.0.0.1:9")
-        Try
-            Using lBoxes As New DialogAnswerer(DialogResult.OK)
-                Assert.Equal(Updater.UpdateStatus.Failure, New Updater().AutoUpdate("", UpdateServer, False))
-                Assert.Contains("There was a problem running the Auto Update.", lBoxes.WaitFor(1))
-            End Using
-        Finally
-            Net.WebRequest.DefaultWebProxy = lProxy
-        End Try
+        TestHost.throughDeadProxy(Sub()
+                                      Using lBoxes As New DialogAnswerer(DialogResult.OK)
+                                          Assert.Equal(Updater.UpdateStatus.Failure, New Updater().AutoUpdate("", UpdateServer, False))
+                                          Assert.Contains("There was a problem running the Auto Update.", lBoxes.WaitFor(1))
+                                      End Using
+                                  End Sub)
         Assert.Contains("could not update", IO.File.ReadAllText(App.getErrorLogFile))
     End Sub
 End Class
