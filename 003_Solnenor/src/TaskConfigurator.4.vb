@@ -608,11 +608,11 @@ Partial Public Class TaskConfigurator
         Next
     End Sub
 
-    Private Sub tbBackupDelay_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub tbBackupDelay_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles tbBackupDelay.TextChanged
         verifyTask(TaskConfigurator.ValidateMode.type)
     End Sub
 
-    Private Sub cbValidateTarget_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub cbValidateTarget_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cbValidateTarget.CheckedChanged
         If Not gInitialized Then Exit Sub
 
         If Not cbValidateTarget.Checked Then
@@ -620,10 +620,10 @@ Partial Public Class TaskConfigurator
             If MsgBox("You are about to deactivated Target Validation! " + vbCrLf + vbCrLf + "Deactivating Target Validation might cause" + vbCrLf + "files to be saved to unsecured devices!" + vbCrLf + vbCrLf + "Are you sure you want to deactivate the " + vbCrLf + "Target Validation mechanism for this task?", MsgBoxStyle.Exclamation + MsgBoxStyle.YesNo, App.getDisplayName & " - Security warning") = MsgBoxResult.No Then
                 cbValidateTarget.Checked = True
             Else
-                NotificationManager.NotifyWarning(gConfig.Name, "Target Validation mechanism deactivated!", False)
+                NotificationManager.NotifyWarning(tbTaskName.Text, "Target Validation mechanism deactivated!", False)
             End If
         Else
-            NotificationManager.NotifyInfo(gConfig.Name, "Target Validation mechanism activated.", False)
+            NotificationManager.NotifyInfo(tbTaskName.Text, "Target Validation mechanism activated.", False)
         End If
     End Sub
 

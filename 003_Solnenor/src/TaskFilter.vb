@@ -4,8 +4,8 @@ Imports System.IO
 
 ''' <summary>
 ''' Holds the per-folder filters of one task. Fill it with load or addFilter, set basePath, call
-''' prepare, then call match per file. Before prepare no folder is in the match list, so match takes
-''' every file in.
+''' prepare, then call match per file. Before prepare no folder is in the match list, so match leaves
+''' every file out.
 ''' </summary>
 Public Class TaskFilter
     Private gFilterDirList As New ArrayList
@@ -382,14 +382,14 @@ Public Class TaskFilter
             Next
         End If
 
-        ' A file that no folder matches is still taken in. The warning and the log entry come only
-        ' for the first such file per instance.
+        ' A file that no folder matches is left out. The warning and the log entry come only for
+        ' the first such file per instance.
         If Not gInvalidWarned Then
             NotificationManager.NotifyError(gName, "The file did not match any filter! Please verify the filter settings!", False)
             ErrorHandler.GetInstance().WriteToErrorLog(aFullFilePath, New Exception, "The file did not match any filter!", True)
             gInvalidWarned = True
         End If
-        match = True
+        match = False
     End Function
 
     '-----------------------------------------------------------------------

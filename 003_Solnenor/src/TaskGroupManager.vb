@@ -297,12 +297,14 @@ Public Class TaskGroupManager
             Return
         End If
 
-        ' ContainsKey matches item Name, the stored key, not the displayed label.
-        If lvGroups.Items.ContainsKey(tbGroupName.Text) Then
-            NotificationManager.NotifyFailure("TaskGroupManager", "This group already exists!", False)
-            lvGroups.EndUpdate()
-            Return
-        End If
+        ' The typed name is compared with the labels of the other groups, ignoring case.
+        For Each lvi As ListViewItem In lvGroups.Items
+            If lvi IsNot lvGroups.SelectedItems.Item(0) AndAlso String.Compare(lvi.Text, tbGroupName.Text, True) = 0 Then
+                NotificationManager.NotifyFailure("TaskGroupManager", "This group already exists!", False)
+                lvGroups.EndUpdate()
+                Return
+            End If
+        Next
 
 
         lvGroups.BeginUpdate()

@@ -403,5 +403,10 @@ Public Class EngineTests
         Assert.False(gFcm.config.Filter.match(src("a.tmp")))
         Assert.True(gFcm.config.Filter.match(src("sub/b.doc")))
         Assert.False(gFcm.config.Filter.match(src("sub/b.txt")))
+        ' include only: a file that no mask takes in stays out
+        IO.File.WriteAllText(App.getFilterFile(gName), "<filter><directory><name></name><include>*.txt</include></directory></filter>")
+        Assert.True(gFcm.config.loadFilters())
+        Assert.True(gFcm.config.Filter.match(src("a.txt")))
+        Assert.False(gFcm.config.Filter.match(src("b.png")))
     End Sub
 End Class
