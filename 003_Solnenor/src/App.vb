@@ -543,22 +543,32 @@ Public Class App
         allusersRegkeyRun = Registry.LocalMachine.OpenSubKey("SOFTWARE\\Microsoft\\Windows\\CurrentVersion\\Run", False)
 
         'Determine whether to run this code
-        If (aoRegister.GetValue(App.getAppName) Is Nothing) And (allusersRegkeyRun.GetValue(App.getAppName) Is Nothing) Then
-            Return False
-        Else
-            Return True
-        End If
+        Try
+            If (aoRegister.GetValue(App.getAppName) Is Nothing) And (allusersRegkeyRun.GetValue(App.getAppName) Is Nothing) Then
+                Return False
+            Else
+                Return True
+            End If
+        Finally
+            ' Closed, so that the next call reads what RunAtStartup.exe wrote meanwhile.
+            aoRegister.Close()
+            allusersRegkeyRun.Close()
+        End Try
     End Function
 
     Public Shared Function runAtStartupAllUsers() As Boolean
         Dim allusersRegkeyRun As RegistryKey
         ' The key is opened read-only
         allusersRegkeyRun = Registry.LocalMachine.OpenSubKey("SOFTWARE\\Microsoft\\Windows\\CurrentVersion\\Run", False)
-        If (allusersRegkeyRun.GetValue(App.getAppName) Is Nothing) Then
-            Return False
-        Else
-            Return True
-        End If
+        Try
+            If (allusersRegkeyRun.GetValue(App.getAppName) Is Nothing) Then
+                Return False
+            Else
+                Return True
+            End If
+        Finally
+            allusersRegkeyRun.Close()
+        End Try
     End Function
 
     ' Determine if the new Info tab may be shown

@@ -108,7 +108,7 @@ Public Class SelfBackup
     ''' <summary>
     ''' The argument order sets the direction, so restore passes the backup folder as the source.
     ''' Each target folder is emptied first so files removed at the source do not linger. A missing
-    ''' source subfolder throws after its target has already been emptied.
+    ''' source subfolder leaves its target empty.
     ''' </summary>
     Private Shared Sub doBackup(ByVal aSourcePath As String, ByVal aTargetPath As String)
         If Not Directory.Exists(aTargetPath) Then
@@ -133,6 +133,7 @@ Public Class SelfBackup
     End Sub
     Private Shared Sub copyFiles(ByVal sourceFolder As String, ByVal targetFolder As String)
         ' Only plain files at this level are copied, and subdirectories are skipped.
+        If Not Directory.Exists(sourceFolder) Then Exit Sub
         For Each file As String In Directory.GetFileSystemEntries(sourceFolder)
             If Not System.IO.Directory.Exists(file) Then
                 IO.File.Copy(file, IO.Path.Combine(targetFolder, IO.Path.GetFileName(file)), True)

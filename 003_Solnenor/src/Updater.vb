@@ -66,6 +66,8 @@ Friend Class Updater
         Dim uri As String = RemoteUri + sfile
         request.setUrl(uri.ToLower())
         request.useDefaultProxy = useDefaultProxy
+        Dim webClient As Net.WebClient = App.getWebClient(useDefaultProxy)
+        If Not webClient Is Nothing Then request.proxy = webClient.Proxy
         Dim response As Response = request.post()
 
         Dim linefilter As Char() = {Chr(13), Chr(13), Chr(10)}
@@ -97,6 +99,7 @@ Friend Class Updater
                     ErrorHandler.GetInstance.WriteToLog("Saving to " + savePath)
 
                     Dim request As New WebIO7.Request()
+                    request.proxy = Me.request.proxy
 
                     Dim response2 As Response = request.download(fileUri, savePath)
 

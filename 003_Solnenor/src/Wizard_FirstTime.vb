@@ -95,6 +95,7 @@ Public NotInheritable Class Wizard_FirstTime
                 Exit Sub
             End If
         End If
+        App.setBoolProperty("UpdateOnStartup", rbCheckForUpdates.Checked)
         App.checkForUpdate(rbCheckForUpdates.Checked)
         If rbNovice.Checked Then
             App.setProperty("SkilLevel", "Novice")

@@ -64,7 +64,8 @@ Public Class frmFSW
         wsManager.initialize()
 
         App.runPhase = App.RunPhases.Running
-        App.checkForUpdate(False)
+        ' After the first-start wizard its answer has decided the update check.
+        If Not App.isFirstTime Then App.checkForUpdate(False)
         SelfBackup.trySelfBackup()
 
         If App.getAppStatus("gracefull") <> "gracefull" And Info.showAbnormalTermination Then

@@ -1,6 +1,6 @@
 Imports System.Reflection
 
-' General settings' web jobs against stubs/vendorserver, started by .ci/test.
+' General settings' jobs; the web ones against stubs/vendorserver, started by .ci/test.
 Public Class MainSettingsTests
     Private ReadOnly gSettings As MainSettings
 
@@ -40,5 +40,23 @@ Public Class MainSettingsTests
             click("Button1_Click")
             Assert.Contains("Connection failed", lBoxes.WaitFor(1))
         End Using
+    End Sub
+
+    ''' <summary>
+    ''' RunAtStartup.exe started as App.runAtStartup starts it; that looks for it beside the running
+    ''' program, which in a test is the test host.
+    ''' </summary>
+    Private Shared Sub runHelper(ByVal aArguments As String)
+        Using lProcess As Process = Process.Start(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "RunAtStartup.exe"), "-name=Solnenor -app=/opt/solnenor/Solnenor.exe" & aArguments)
+            lProcess.WaitForExit(10000)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub RunAtStartupReadsWhatTheHelperWroteMeanwhile()
+        runHelper("")
+        Assert.True(App.runAtStartup())
+        runHelper(" -unset")
+        Assert.False(App.runAtStartup())
     End Sub
 End Class

@@ -7,6 +7,7 @@ Imports System.Reflection
 Public Class StartupTests
     Implements IDisposable
 
+    Private Const ManagerKey As String = "SOFTWARE\Quaritec\Solnenor\StartupManager"
     Private ReadOnly gRoot As String = Path.Combine(Path.GetTempPath(), "startuptests-" & Guid.NewGuid().ToString("N"))
     Private ReadOnly gOldConfigHome As String = Environment.GetEnvironmentVariable("XDG_CONFIG_HOME")
     Private ReadOnly gOldStatus As String
@@ -56,34 +57,43 @@ Public Class StartupTests
         Return Nothing
     End Function
 
-    ''' <summary>The error log; empty while the program is writing to it.</summary>
-    Private Shared Function logText() As String
-        Try
-            Return IO.File.ReadAllText(App.getErrorLogFile)
-        Catch ex As IOException
-            Return ""
-        End Try
-    End Function
-
     Private Shared Function page(ByVal aName As String) As TabPage
         Return WorkSpaceManager.getInstance.getOpenPages(aName)
     End Function
 
     <Fact>
-    Public Sub FirstStartShowsTheWizardStoresTheVersionAndCloseRecordsACleanEnd()
+    Public Sub FirstStartShowsTheWizardWhoseUpdateAnswerIsStoredAndCheckedOnce()
+        UpdateTests.holdVersion("99.1")
         Dim lWizardShown As Boolean = False
-        TestHost.throughDeadProxy(Sub()
-                                      Using lTimer As New Timer With {.Interval = 50}
-                                          AddHandler lTimer.Tick, Sub()
-                                                                      Dim lWizard As Form = shownForm("Wizard_FirstTime")
-                                                                      If lWizard IsNot Nothing Then lWizardShown = True : lWizard.Close()
-                                                                  End Sub
-                                          lTimer.Start()
-                                          start()
-                                      End Using
-                                      ' the update check of a first start fails at the dead proxy before the proxy is put back
-                                      Assert.True(TestHost.waitFor(Function() logText().Contains("could not update")))
-                                  End Sub)
+        ' Another user manages the startup entry, so the wizard does not run RunAtStartup.exe, which
+        ' App.runAtStartup looks for beside the test host.
+        Using lManager As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.LocalMachine.CreateSubKey(ManagerKey)
+            lManager.SetValue("Manager", "another user")
+        End Using
+        StartupManag.init()
+        Try
+            Using lBoxes As New DialogAnswerer(DialogResult.No)
+                Using lTimer As New Timer With {.Interval = 50}
+                    AddHandler lTimer.Tick, Sub()
+                                                Dim lWizard As Form = shownForm("Wizard_FirstTime")
+                                                If lWizard Is Nothing OrElse lWizardShown Then Exit Sub
+                                                lWizardShown = True
+                                                GetType(Wizard_FirstTime).GetMethod("btDone_Click", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lWizard, {Nothing, EventArgs.Empty})
+                                            End Sub
+                    lTimer.Start()
+                    start()
+                End Using
+                ' the wizard's check offers the version once (declined) and then says up to date
+                Dim lTexts As String = lBoxes.WaitFor(3, 5)
+                Assert.Equal(1, lTexts.Split({"(99.1) is available"}, StringSplitOptions.None).Length - 1)
+                Assert.Contains("is up to date", lTexts)
+            End Using
+        Finally
+            Using lManager As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey(ManagerKey, True)
+                lManager.DeleteValue("Manager")
+            End Using
+        End Try
+        Assert.Equal("Y", App.getProperty("UpdateOnStartup", ""))
 
         Assert.True(lWizardShown And App.isFirstTime And App.hasConfigFile)
         Assert.Equal(App.getAppVersion, App.getProperty("version", ""))
@@ -154,18 +164,19 @@ Public Class StartupTests
     End Sub
 
     <Fact>
-    Public Sub RestoreConfigurationCopiesTheSelfBackupBack()
-        writeConfig("<SkilLevel>Expert</SkilLevel><Marker>now</Marker>")
-        Dim lSaved As String = Path.Combine(gRoot, "bak", App.getAppName & " settings")
-        Directory.CreateDirectory(Path.Combine(lSaved, "config"))
-        Directory.CreateDirectory(Path.Combine(lSaved, "groups"))
-        IO.File.WriteAllText(Path.Combine(lSaved, "Solnenor.xml"), "<Config><UpdateOnStartup>N</UpdateOnStartup><Marker>saved</Marker></Config>")
+    Public Sub SelfBackupOfAFreshProfileIsRestoredBack()
+        writeConfig("<SkilLevel>Expert</SkilLevel><Marker>saved</Marker>")
         start()
         WorkSpaceManager.getInstance.OpenSettings()
         Dim lSettings As TabPage = page("SETTINGS_SCREEN")
         Dim lTree As TreeView = DirectCast(lSettings.Controls.Find("tvSettings", True)(0), TreeView)
         lTree.SelectedNode = lTree.Nodes.Find("nSelfBackup", True)(0)
         lSettings.Controls.Find("tbSelfBackupPath", True)(0).Text = Path.Combine(gRoot, "bak")
+        ' a fresh profile has no groups folder yet
+        NotificationManager.getLastMessages().Clear()
+        DirectCast(lSettings.Controls.Find("bSelfBackupNow", True)(0), Button).PerformClick()
+        Assert.Contains(NotificationManager.getLastMessages().ToArray(), Function(m) CStr(m).Contains("Self backup succesfully executed."))
+        App.setProperty("Marker", "now")
         DirectCast(lSettings.Controls.Find("bSelfRestoreNow", True)(0), Button).PerformClick()
         Assert.Equal("saved", App.getProperty("Marker", ""))
     End Sub

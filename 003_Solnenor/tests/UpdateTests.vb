@@ -6,7 +6,7 @@ Public Class UpdateTests
         TestHost.setUp()
     End Sub
 
-    Private Shared Sub holdVersion(ByVal aVersion As String)
+    Friend Shared Sub holdVersion(ByVal aVersion As String)
         IO.File.WriteAllText(Path.Combine(Environment.GetEnvironmentVariable("VENDOR_STATE"), "version"), aVersion)
     End Sub
 
@@ -45,5 +45,24 @@ Public Class UpdateTests
                                       End Using
                                   End Sub)
         Assert.Contains("could not update", IO.File.ReadAllText(App.getErrorLogFile))
+    End Sub
+
+    <Fact>
+    Public Sub UserSetProxyFromTheSettingsCarriesTheCheck()
+        holdVersion(Application.ProductVersion)
+        Dim lOldConfigHome As String = Environment.GetEnvironmentVariable("XDG_CONFIG_HOME")
+        Dim lProfile As String = Path.Combine(Path.GetTempPath(), "updateproxy-" & Guid.NewGuid().ToString("N"))
+        Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", lProfile)
+        Try
+            Directory.CreateDirectory(App.getAppDataPath)
+            IO.File.WriteAllText(App.getAppPropertyFile, "<Config><UseDefaultProxy>N</UseDefaultProxy><UseUserSetProxy>Y</UseUserSetProxy></Config>")
+            App.setSecuredProperty("ProxyAddress", "127.0.0.1")
+            App.setSecuredProperty("ProxyPort", "8765")
+            ' the system proxy is dead, so only the saved one reaches the server
+            TestHost.throughDeadProxy(Sub() Assert.Equal(Updater.UpdateStatus.UpToDate, New Updater().AutoUpdate("", UpdateServer, True)))
+        Finally
+            Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", lOldConfigHome)
+            Directory.Delete(lProfile, True)
+        End Try
     End Sub
 End Class

@@ -1,13 +1,14 @@
 ' Stand-in for the outside WebIO7 library (web requests for the update check), which is not
 ' in the tree and which no package registry serves. Written from its callers (Updater.vb,
 ' ErrorHandler.vb): only the members they use, doing the HTTP work with .NET's WebClient.
-' Both tries go through the system's default proxy (under Mono: the http_proxy variable);
-' useDefaultProxy = True adds the default credentials.
+' Requests go through proxy when one is handed in, else through the system's default proxy
+' (under Mono: the http_proxy variable); useDefaultProxy = True adds the default credentials.
 Namespace WebIO7
 
     Public Class Request
 
         Public useDefaultProxy As Boolean = False
+        Public proxy As IWebProxy = Nothing
         Private url As String
 
         Public Sub setUrl(ByVal aUrl As String)
@@ -16,6 +17,7 @@ Namespace WebIO7
 
         Private Function getClient() As WebClient
             Dim client As New WebClient()
+            If Not proxy Is Nothing Then client.Proxy = proxy
             If useDefaultProxy Then
                 client.UseDefaultCredentials = True
                 If Not client.Proxy Is Nothing Then client.Proxy.Credentials = CredentialCache.DefaultNetworkCredentials
