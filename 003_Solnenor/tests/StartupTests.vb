@@ -64,7 +64,7 @@ Public Class StartupTests
     <Fact>
     Public Sub FirstStartShowsTheWizardWhoseUpdateAnswerIsStoredAndCheckedOnce()
         UpdateTests.holdVersion("99.1")
-        Dim lWizardShown As Boolean = False
+        Dim lWizard As Form = Nothing
         ' Another user manages the startup entry, so the wizard does not run RunAtStartup.exe, which
         ' App.runAtStartup looks for beside the test host.
         Using lManager As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.LocalMachine.CreateSubKey(ManagerKey)
@@ -75,10 +75,14 @@ Public Class StartupTests
             Using lBoxes As New DialogAnswerer(DialogResult.No)
                 Using lTimer As New Timer With {.Interval = 50}
                     AddHandler lTimer.Tick, Sub()
-                                                Dim lWizard As Form = shownForm("Wizard_FirstTime")
-                                                If lWizard Is Nothing OrElse lWizardShown Then Exit Sub
-                                                lWizardShown = True
-                                                GetType(Wizard_FirstTime).GetMethod("btDone_Click", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lWizard, {Nothing, EventArgs.Empty})
+                                                If lWizard Is Nothing Then
+                                                    lWizard = shownForm("Wizard_FirstTime")
+                                                    If lWizard IsNot Nothing Then GetType(Wizard_FirstTime).GetMethod("btDone_Click", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lWizard, {Nothing, EventArgs.Empty})
+                                                ElseIf lWizard.Visible Then
+                                                    ' Mono drops the wizard's own Close while the check's box, shown on
+                                                    ' another thread, has disabled it; the user closes it once more.
+                                                    lWizard.Close()
+                                                End If
                                             End Sub
                     lTimer.Start()
                     start()
@@ -95,7 +99,7 @@ Public Class StartupTests
         End Try
         Assert.Equal("Y", App.getProperty("UpdateOnStartup", ""))
 
-        Assert.True(lWizardShown And App.isFirstTime And App.hasConfigFile)
+        Assert.True(lWizard IsNot Nothing And App.isFirstTime And App.hasConfigFile)
         Assert.Equal(App.getAppVersion, App.getProperty("version", ""))
         Assert.True(Info.showAbnormalTermination)
         Assert.True(App.appIcon IsNot Nothing AndAlso App.appIcon.Visible)
