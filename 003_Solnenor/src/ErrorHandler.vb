@@ -40,6 +40,7 @@ Public Class ErrorHandler
 	' -- log/report info -- 
 
 	Public Sub LogEvent(ByVal pOrigin As String, ByVal pMessage As String)
+		WriteToLog(pOrigin & ":" & pMessage)
 	End Sub
 
 	Public Sub HandleCriticalException(ByVal Sender As Object, ByVal t As System.Threading.ThreadExceptionEventArgs)

@@ -30,19 +30,19 @@ Public Class InfoScreens
     End Function
 
     Private Sub lbSite_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lbSite.LinkClicked
-        System.Diagnostics.Process.Start("http://www.quaritec.example")
+        App.browse("http://www.quaritec.example")
     End Sub
 
     Private Sub LinkLabel1_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
-        System.Diagnostics.Process.Start("http://quaritec.example/index.php/support")
+        App.browse("http://quaritec.example/index.php/support")
     End Sub
 
     Private Sub LinkLabel2_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel2.LinkClicked
-        System.Diagnostics.Process.Start("http://quaritec.example/index.php/support?sid=" & App.getAppSerial)
+        App.browse("http://quaritec.example/index.php/support?sid=" & App.getAppSerial)
     End Sub
 
     Private Sub lbInfoMail_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lbInfoMail.LinkClicked
-        System.Diagnostics.Process.Start("mailto:info@quaritec.example")
+        App.browse("mailto:info@quaritec.example")
     End Sub
 
     Private Sub lbCommercialMail_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)

@@ -366,11 +366,11 @@ Partial Public Class MainSettings : Inherits WorkSpace
     End Sub
 
     Private Sub LinkLabel1_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
-        Process.Start("http://www.vendor.example/products/yadisbackup.html?sid=" + App.getAppSerial())
+        App.browse("http://www.vendor.example/products/yadisbackup.html?sid=" + App.getAppSerial())
     End Sub
 
     Private Sub LinkLabel2_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel2.LinkClicked
-        Process.Start("http://www.vendor.example/support.html")
+        App.browse("http://www.vendor.example/support.html")
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click

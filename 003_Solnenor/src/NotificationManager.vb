@@ -68,8 +68,8 @@ Public Class NotificationManager
         If Not gRunning Then
             tNotifyThread = New Threading.Thread(AddressOf notificationProcessor)
             If (tNotifyThread.ThreadState = Threading.ThreadState.Unstarted) Then
-                tNotifyThread.Start()
                 gRunning = True
+                tNotifyThread.Start()
             End If
         End If
     End Sub

@@ -42,6 +42,16 @@ Public Class MainSettingsTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub LinksOfSettingsAndAboutReportWhatCannotBeOpened()
+        Dim lAbout As New InfoScreens
+        NotificationManager.getLastMessages().Clear()
+        For Each lLink As LinkLabel In {gSettings.LinkLabel2, lAbout.lbSite}
+            GetType(LinkLabel).GetMethod("OnLinkClicked", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lLink, {New LinkLabelLinkClickedEventArgs(lLink.Links(0))})
+        Next
+        Assert.Equal(2, NotificationManager.getLastMessages().ToArray().Count(Function(m) CStr(m).Contains("Navigator:")))
+    End Sub
+
     ''' <summary>
     ''' RunAtStartup.exe started as App.runAtStartup starts it; that looks for it beside the running
     ''' program, which in a test is the test host.

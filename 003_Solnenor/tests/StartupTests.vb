@@ -144,6 +144,26 @@ Public Class StartupTests
     End Sub
 
     <Fact>
+    Public Sub NotificationRaisedAfterTheWorkerEndedIsStillRaised()
+        Info.initialize()
+        Dim lRaised As New List(Of String)
+        Dim lHandler As NotificationManager.NotifyEventHandler = Sub(aName, aMessage, aType, aRequest) If aName = "Probe" Then lRaised.Add(aMessage)
+        AddHandler NotificationManager.Notify, lHandler
+        Try
+            ' as ten saves in a row give them; the worker ends after each (the first two only warm it up)
+            Dim lMessages As String() = Enumerable.Range(1, 10).Select(Function(i) "saved " & i).ToArray()
+            For Each lMessage As String In lMessages
+                NotificationManager.NotifyInfo("Probe", lMessage)
+                Dim lWorker As Threading.Thread = DirectCast(GetType(NotificationManager).GetField("tNotifyThread", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing), Threading.Thread)
+                Assert.True(lWorker.Join(10000))
+            Next
+            Assert.Equal(lMessages, lRaised)
+        Finally
+            RemoveHandler NotificationManager.Notify, lHandler
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub TrayDoubleClickBringsBackTheWindowHiddenToTheTray()
         writeConfig("")
         start()
