@@ -21,7 +21,7 @@ Friend Class DialogAnswerer
         While Not gStop
             Try
                 For Each lForm As Form In Application.OpenForms
-                    If lForm.GetType.Name = "MessageBoxForm" AndAlso lForm.Visible AndAlso lForm.Tag Is Nothing Then
+                    If lForm.GetType.Name = "MessageBoxForm" AndAlso lForm.Visible AndAlso lForm.IsHandleCreated AndAlso lForm.Tag Is Nothing Then
                         lForm.Tag = Me
                         Dim lText As String = lForm.Text
                         For Each lField As FieldInfo In lForm.GetType.GetFields(BindingFlags.Instance Or BindingFlags.NonPublic)
@@ -35,7 +35,8 @@ Friend Class DialogAnswerer
                     End If
                 Next
             Catch ex As InvalidOperationException
-                ' the list of open forms changed while it was read; look again
+                ' the list of open forms changed while it was read; look again (a box is marked
+                ' answered only once it has the handle that BeginInvoke needs)
             End Try
             Threading.Thread.Sleep(50)
         End While
