@@ -44,11 +44,12 @@ Public Class MainSettingsTests
 
     <Fact>
     Public Sub LinksOfSettingsAndAboutReportWhatCannotBeOpened()
-        Dim lAbout As New InfoScreens
-        NotificationManager.getLastMessages().Clear()
-        For Each lLink As LinkLabel In {gSettings.LinkLabel2, lAbout.lbSite}
-            GetType(LinkLabel).GetMethod("OnLinkClicked", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lLink, {New LinkLabelLinkClickedEventArgs(lLink.Links(0))})
-        Next
+        Using lAbout As New InfoScreens
+            NotificationManager.getLastMessages().Clear()
+            For Each lLink As LinkLabel In {gSettings.LinkLabel2, lAbout.lbSite}
+                GetType(LinkLabel).GetMethod("OnLinkClicked", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lLink, {New LinkLabelLinkClickedEventArgs(lLink.Links(0))})
+            Next
+        End Using
         Assert.Equal(2, NotificationManager.getLastMessages().ToArray().Count(Function(m) CStr(m).Contains("Navigator:")))
     End Sub
 
