@@ -142,13 +142,14 @@ namespace fileUtils
 				}
 
 				i = 0;
-				// Hashtable.Add throws on a duplicate key, whether from a file matched twice or a
-				// key the caller already had. That ends the whole call through the outer catch.
+				// A file matched by two patterns, or a key the caller already had, is listed once;
+				// Hashtable.Add would throw and end the whole call through the outer catch.
 				for ( i = 0; i < arrDriveFiles.Count; i++ )
 				{
 					//Add the items to the dynamic array so we can can keep 
 					//track of them separately
-					p_htFiles.Add( arrDriveFiles[i], arrDriveFiles[i]);
+					if ( !p_htFiles.ContainsKey( arrDriveFiles[i] ) )
+						p_htFiles.Add( arrDriveFiles[i], arrDriveFiles[i]);
 				}
 
 				if ( p_SearchSubdirs)

@@ -46,5 +46,10 @@ public class FilesModTests : IDisposable
 		dirs = new Hashtable(); files = new Hashtable();
 		FilesMod.CreateFileList(root, new[] { "*.doc", "*.txt" }, ref dirs, ref files, false);
 		Assert.Equal(new[] { "a.txt", "b.doc" }, Names(files));
+
+		// a.txt matches both patterns: it is listed once and the subfolders are still walked
+		dirs = new Hashtable(); files = new Hashtable();
+		FilesMod.CreateFileList(root, new[] { "*.txt", "a.*" }, ref dirs, ref files, true);
+		Assert.Equal(new[] { "a.txt", "sub/c.txt", "sub/deep/e.txt" }, Names(files));
 	}
 }
