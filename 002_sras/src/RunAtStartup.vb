@@ -52,11 +52,12 @@ Module Secure
 			.Verb = "runas"
 		End With
 		Try
-			Dim lProcess As Process = System.Diagnostics.Process.Start(pInfo)
-			If aWait Then
-				' Keeps the caller alive until the elevated copy has finished its change.
-				lProcess.WaitForExit()
-			End If
+			Using lProcess As Process = System.Diagnostics.Process.Start(pInfo)
+				If aWait Then
+					' Keeps the caller alive until the elevated copy has finished its change.
+					lProcess.WaitForExit()
+				End If
+			End Using
 		Catch ex As Exception
 			MsgBox(ex.Message)
 		End Try

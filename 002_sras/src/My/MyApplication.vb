@@ -56,6 +56,7 @@ Partial Class MyApplication
 			If vCheckKey.GetValue(name) IsNot Nothing Then
 				isForAll = True
 			End If
+			vCheckKey.Close()
 			dbgMsg("isForAll=" & isForAll & "  - doset=" & setOn & "  - allusers=" & isAllUsers)
 			' Admin is needed when an all-users request would change the machine entry, or when a
 			' per-user request finds a machine entry that must go. E.g. -allusers when the entry
@@ -90,7 +91,7 @@ Partial Class MyApplication
 				If neededAdmin Then
 					Dim lStartupManagerKey As Microsoft.Win32.RegistryKey = LocalMachine.OpenSubKey("SOFTWARE\\Quaritec\\Solnenor\\StartupManager", True)
 					If lStartupManagerKey Is Nothing Then
-						LocalMachine.CreateSubKey("SOFTWARE\\Quaritec\\Solnenor\\StartupManager")
+						LocalMachine.CreateSubKey("SOFTWARE\\Quaritec\\Solnenor\\StartupManager").Close()
 						lStartupManagerKey = LocalMachine.OpenSubKey("SOFTWARE\\Quaritec\\Solnenor\\StartupManager", True)
 					End If
 					Dim lRunKey = LocalMachine.OpenSubKey("SOFTWARE\\Microsoft\\Windows\\CurrentVersion\\Run", Microsoft.Win32.RegistryKeyPermissionCheck.ReadWriteSubTree, RegistryRights.FullControl)
@@ -104,6 +105,8 @@ Partial Class MyApplication
 						lRunKey.DeleteValue(name, False)
 						lStartupManagerKey.DeleteValue("Manager", False)
 					End If
+					lRunKey.Close()
+					lStartupManagerKey.Close()
 				End If
 
 				' Always runs, so an all-users setting also drops the per-user entry and it never
@@ -116,6 +119,7 @@ Partial Class MyApplication
 					dbgMsg("Removing CurrentUser key " & name)
 					rKey.DeleteValue(name, False)
 				End If
+				rKey.Close()
 
 			End If
 			' Cancelling startup ends the program without showing the form.
