@@ -514,6 +514,7 @@ Public Class DirTree
             EndUpdate()
             gLoaded = True
         Catch ex As Exception
+            EndUpdate()
             NotificationManager.NotifyFailure(aTaskName, "Could not load filter: " & ex.Message, False)
         End Try
     End Sub
@@ -538,9 +539,9 @@ Public Class DirTree
             aNodeName = aPath.Substring(0, idx)
             restPath = aPath.Substring(idx + 1)
         End If
-        ' The first segment may name aNode itself, or be empty. Otherwise it must name a direct
-        ' child.
-        If aNode.Text = aNodeName Or aNodeName = "" Then
+        ' An empty first segment stands for aNode itself. Otherwise it must name a direct child,
+        ' even one named like aNode.
+        If aNodeName = "" Then
             resultat = aNode
             foundIt = True
         End If
@@ -577,7 +578,7 @@ Public Class DirTree
             aNodeName = aPath.Substring(0, idx)
             restPath = aPath.Substring(idx + 1)
         End If
-        If aNode.Text = aNodeName Or aNodeName = "" Then
+        If aNodeName = "" Then
             resultat = aNode
             foundIt = True
         End If

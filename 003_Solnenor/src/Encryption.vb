@@ -24,10 +24,10 @@ Public Class Encryption
 
             ' byte array of chars for input file, block by block
             Dim src(4096) As Byte
-            Dim totBytesRead As Long = 8
+            Dim totBytesRead As Long = 0
 
             ' Convert the string to an array of bytes
-            ReDim buffer(inName.Length)
+            ReDim buffer(inName.Length - 1)
             Dim ascnet As New System.Text.ASCIIEncoding
             Dim readcount As Integer = 0
             ascnet.GetBytes(inName, readcount, inName.Length, buffer, readcount)
@@ -148,7 +148,7 @@ Public Class Encryption
     Private Shared Function ByteArrayToHexString(ByVal aByteArray As Byte()) As String
         Dim sOutBuff As String = Nothing
         For Each lByte As Byte In aByteArray
-            sOutBuff = sOutBuff & Hex(lByte)
+            sOutBuff = sOutBuff & Hex(lByte).PadLeft(2, "0"c)
         Next
         Return sOutBuff
     End Function

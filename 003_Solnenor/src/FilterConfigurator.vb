@@ -155,7 +155,8 @@ Public Class FilterConfigurator
 
     ''' <summary>
     ''' Renaming a stored mask is done as delete old plus add new. A Nothing label means the edit
-    ''' produced no new text, and the node is left unchanged.
+    ''' produced no new text, and the node is left unchanged. Otherwise the row's Tag becomes the
+    ''' stored mask, so a later rename or delete acts on it.
     ''' </summary>
     Private Sub lvDirIncMasks_AfterLabelEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.LabelEditEventArgs) Handles lvDirIncMasks.AfterLabelEdit
         Dim lItem As ListViewItem = Me.lvDirIncMasks.Items(e.Item)
@@ -167,6 +168,7 @@ Public Class FilterConfigurator
             delIncludeMask(lItem.Tag.ToString, True)
             addIncludeMask(e.Label, True)
         End If
+        If e.Label <> "" Then lItem.Tag = e.Label
     End Sub
 
     Private Sub lvDirExcMasks_BeforeLabelEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.LabelEditEventArgs) Handles lvDirExcMasks.BeforeLabelEdit
@@ -191,6 +193,7 @@ Public Class FilterConfigurator
             delExcludeMask(lItem.Tag.ToString, True)
             addExcludeMask(e.Label, True)
         End If
+        If e.Label <> "" Then lItem.Tag = e.Label
     End Sub
 
     Public Sub loadFilters(ByVal aForce As Boolean)
@@ -431,15 +434,15 @@ Public Class FilterConfigurator
         deleteIncludeMask()
     End Sub
     ''' <summary>
-    ''' Placeholder rows are skipped. A new row not yet stored is only removed from the list. When
-    ''' the list ends up empty, a placeholder matching the node level comes back, which needs a
-    ''' selected tree node.
+    ''' Placeholder rows and rows without a Tag are skipped. A new row not yet stored is only
+    ''' removed from the list. When the list ends up empty and a tree node is selected, a
+    ''' placeholder matching the node level comes back.
     ''' </summary>
     Private Sub deleteIncludeMask()
         Dim lMaskItem As ListViewItem
         If Me.lvDirIncMasks.SelectedItems.Count > 0 Then
             For Each lMaskItem In Me.lvDirIncMasks.SelectedItems
-                If Not lMaskItem.Tag.ToString = gVirtualMaskItem Then
+                If lMaskItem.Tag IsNot Nothing AndAlso Not lMaskItem.Tag.ToString = gVirtualMaskItem Then
                     If Not lMaskItem.Tag.ToString = gNewMaskItem Then
                         delIncludeMask(lMaskItem.Tag.ToString, True)
                     End If
@@ -447,7 +450,7 @@ Public Class FilterConfigurator
                 End If
             Next
         End If
-        If Me.lvDirIncMasks.Items.Count = 0 Then
+        If Me.lvDirIncMasks.Items.Count = 0 AndAlso Me.DirTree1.SelectedNode IsNot Nothing Then
             If Me.DirTree1.SelectedNode.Level > 0 Then
                 addSameAsParentMask(Me.lvDirIncMasks)
             Else
@@ -463,7 +466,7 @@ Public Class FilterConfigurator
         Dim lMaskItem As ListViewItem
         If Me.lvDirExcMasks.SelectedItems.Count > 0 Then
             For Each lMaskItem In Me.lvDirExcMasks.SelectedItems
-                If Not lMaskItem.Tag.ToString = gVirtualMaskItem Then
+                If lMaskItem.Tag IsNot Nothing AndAlso Not lMaskItem.Tag.ToString = gVirtualMaskItem Then
                     If Not lMaskItem.Tag.ToString = gNewMaskItem Then
                         delExcludeMask(lMaskItem.Tag.ToString, True)
                     End If
@@ -471,7 +474,7 @@ Public Class FilterConfigurator
                 End If
             Next
         End If
-        If Me.lvDirExcMasks.Items.Count = 0 Then
+        If Me.lvDirExcMasks.Items.Count = 0 AndAlso Me.DirTree1.SelectedNode IsNot Nothing Then
             If Me.DirTree1.SelectedNode.Level > 0 Then
                 addSameAsParentMask(Me.lvDirExcMasks)
             Else
@@ -493,7 +496,7 @@ Public Class FilterConfigurator
     Private Sub AllToolStripMenuItem1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles AllToolStripMenuItem1.Click
         Dim lMaskItem As ListViewItem
         For Each lMaskItem In Me.lvDirIncMasks.Items
-            If Not lMaskItem.Tag.ToString = gVirtualMaskItem Then
+            If lMaskItem.Tag IsNot Nothing AndAlso Not lMaskItem.Tag.ToString = gVirtualMaskItem Then
                 If Not lMaskItem.Tag.ToString = gNewMaskItem Then
                     delIncludeMask(lMaskItem.Tag.ToString, True)
                 End If
@@ -510,7 +513,7 @@ Public Class FilterConfigurator
     Private Sub AllToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles AllToolStripMenuItem.Click
         Dim lMaskItem As ListViewItem
         For Each lMaskItem In Me.lvDirExcMasks.Items
-            If Not lMaskItem.Tag.ToString = gVirtualMaskItem Then
+            If lMaskItem.Tag IsNot Nothing AndAlso Not lMaskItem.Tag.ToString = gVirtualMaskItem Then
                 If Not lMaskItem.Tag.ToString = gNewMaskItem Then
                     delExcludeMask(lMaskItem.Tag.ToString, True)
                 End If

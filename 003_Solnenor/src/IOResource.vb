@@ -120,9 +120,9 @@ Public Class IOResource
             ' A Nothing value leaves the flags from the previous base path in place. The getter
             ' then returns Nothing.
             If gBasePath IsNot Nothing Then
-                parseDay = gBasePath.Contains("%Day") Or gBasePath.Contains("%DDD")
+                parseDay = gBasePath.Contains("%Day") Or gBasePath.Contains("%DDD") Or gBasePath.Contains("%dd")
                 parseWeek = gBasePath.Contains("%Week")
-                parseMonth = gBasePath.Contains("%Month") Or gBasePath.Contains("%MM")
+                parseMonth = gBasePath.Contains("%Month") Or gBasePath.Contains("%MM") Or gBasePath.Contains("%mm")
                 parseYear = gBasePath.Contains("%Year")
                 parseUser = gBasePath.Contains("%User")
                 parseBasePath = parseDay Or parseWeek Or parseMonth Or parseYear Or parseUser
@@ -379,12 +379,13 @@ Public Class IOResource
         If aPath Is Nothing Then Return aPath
         If Not aPath.Contains("%") Then Return aPath
         Dim lResult As String = aPath
+        ' The day name goes first, as its token holds the day number's.
+        If parseDay Then lResult = lResult.Replace("%ddd", Now().ToString("ddd")).Replace("%DDD", Now().ToString("ddd"))
         If parseDay Then lResult = lResult.Replace("%dd", Now().ToString("dd"))
-        If parseDay Then lResult = lResult.Replace("%ddd", Now().ToString("ddd"))
         If parseDay Then lResult = lResult.Replace("%Day", Now().ToString("dddd"))
-        If parseWeek Then lResult = lResult.Replace("%Week", Format(Now, "ww"))
+        If parseWeek Then lResult = lResult.Replace("%Week", CStr(DatePart(DateInterval.WeekOfYear, Now)))
         If parseMonth Then lResult = lResult.Replace("%Month", Format(Now, "MMMM"))
-        If parseMonth Then lResult = lResult.Replace("%mm", Format(Now, "MM"))
+        If parseMonth Then lResult = lResult.Replace("%mm", Format(Now, "MM")).Replace("%MM", Format(Now, "MM"))
         If parseYear Then lResult = lResult.Replace("%Year", Format(Now, "yyyy"))
         If parseUser Then lResult = lResult.Replace("%User", Environment.UserName)
         Return lResult

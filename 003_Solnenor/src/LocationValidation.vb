@@ -106,6 +106,8 @@ Public Class LocationValidation
 
             Me.gXmlValidation.AppendChild(lRootNode)
 
+            ' A marker saved before is hidden and system, which Windows refuses to overwrite.
+            If IO.File.Exists(Me.gTargetPath & App.getValidationName(Me.gName)) Then SetAttr(Me.gTargetPath & App.getValidationName(Me.gName), FileAttribute.Normal)
             Me.gXmlValidation.Save(Me.gTargetPath & App.getValidationName(Me.gName))
             lVisibility = GetAttr(Me.gTargetPath & App.getValidationName(Me.gName))
             ' Existing attributes are kept, and Hidden and System are added so the marker stays

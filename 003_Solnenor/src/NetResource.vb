@@ -94,7 +94,7 @@ Public Class NetResource
                 ' CreateDirectory makes every missing level.
                 Directory.CreateDirectory(lBasePath)
             Catch ex As Exception
-                If ex.Message.EndsWith("because a file or directory with the same name already exists22.") = True Then
+                If ex.Message.EndsWith("because a file or directory with the same name already exists.") = True Then
 
                     Dim lFixed As Boolean = False
 
@@ -107,6 +107,7 @@ Public Class NetResource
                     If lBadFile.Exists AndAlso lBadFile.Length = 0 Then
                         lBadFile.Delete()
                         Directory.CreateDirectory(lBasePath)
+                        lFixed = True
                     End If
 
                     If lFixed = False Then
@@ -331,6 +332,7 @@ Public Class NetResource
             Else
                 ' With no old target to move, the renamed source file is copied in fresh.
                 lNewSourceInfo.CopyTo(lNewRemoteTmpFullPath, True)
+                lok = BackupResult.processed
 
                 '----------------------------------------------------------------------------------------------------
                 ' Crude attempt to take over the Readonly attribute
@@ -341,9 +343,6 @@ Public Class NetResource
                         lTargetInfo.Attributes = lTargetInfo.Attributes And (Not FileAttributes.ReadOnly)
                     End If
                     lTargetInfo = Nothing
-                    lok = BackupResult.processed
-                Else
-                    lok = BackupResult.notfound
                 End If
             End If
 

@@ -69,16 +69,16 @@ Public Class RequestManager
         If pProcessPath = gLastFile And (pProcessAction = gLastAction Or (gLastAction = FileProperties.BackupAction.Create) And (pProcessAction = FileProperties.BackupAction.Update)) Then
             Try
                 ' Refreshes the timestamp of the newest pending evaluation, else of the newest
-                ' queued request, so its delay restarts. With both lists empty, the repeat adds
-                ' nothing.
-                If gBckEval.Count > 0 Then
+                ' queued request, when it is for this path, so its delay restarts. Otherwise the
+                ' earlier request has moved on or was filtered out, and a new one is added.
+                If gBckEval.Count > 0 AndAlso DirectCast(gBckEval(gBckEval.Count - 1), BackUpRequest).processPath = pProcessPath Then
                     'replace now
                     DirectCast(gBckEval(gBckEval.Count - 1), BackUpRequest).setNow()
-                Else
+                ElseIf gBckQueue.Count > 0 AndAlso DirectCast(gBckQueue(gBckQueue.Count - 1), BackUpRequest).processPath = pProcessPath Then
                     'update on the queue
-                    If gBckQueue.Count > 0 Then
-                        DirectCast(gBckQueue(gBckQueue.Count - 1), BackUpRequest).setNow()
-                    End If
+                    DirectCast(gBckQueue(gBckQueue.Count - 1), BackUpRequest).setNow()
+                Else
+                    createRequest(pProcessPath, pProcessPathOld, pProcessAction)
                 End If
             Catch ex As Exception
                 ErrorHandler.GetInstance.WriteToErrorLog("Updating existing backlog failed: " & ex.Message & vbCrLf & "==> Creating new backlog.", ex, "RequestManager.addRequest", True)
@@ -99,7 +99,7 @@ Public Class RequestManager
     ''' </summary>
     Public Sub clearAll(ByVal pForce As Boolean)
         If (Not pForce) AndAlso (MsgBox("By clearing the copy queue the backup might not be up-to-date!" & vbLf & "Are you sure you want to cancel this copy process?", _
-             MsgBoxStyle.YesNo Or MsgBoxStyle.Critical Or MsgBoxStyle.Question, Nothing) <> MsgBoxResult.Yes) Then
+             MsgBoxStyle.YesNo Or MsgBoxStyle.Critical, Nothing) <> MsgBoxResult.Yes) Then
             Exit Sub
         End If
         gBckQueue.Clear()

@@ -291,10 +291,10 @@ Public Class TaskConfiguration
             Name = gName
         End Get
         Set(ByVal Value As String)
-            ' A name of 33 or more characters is cut to its first 31. A name of exactly 32
-            ' characters is kept.
+            ' A name of 33 or more characters is cut to its first 32, as many as the editor's
+            ' name box takes.
             gName = Value
-            If gName.Length > 32 Then gName = gName.Substring(0, 31)
+            If gName.Length > 32 Then gName = gName.Substring(0, 32)
             gNeedsSaving = True
             If Not gTarget Is Nothing Then gTarget.name = gName
         End Set
@@ -376,9 +376,9 @@ Public Class TaskConfiguration
             ' The parse flags are computed only in this setter, from the raw value. parsePath
             ' consults them to decide which placeholders to replace.
             If Not gTargetPath Is Nothing Then
-                parseDay = gTargetPath.Contains("%Day") Or gTargetPath.Contains("%DDD")
+                parseDay = gTargetPath.Contains("%Day") Or gTargetPath.Contains("%DDD") Or gTargetPath.Contains("%dd")
                 parseWeek = gTargetPath.Contains("%Week")
-                parseMonth = gTargetPath.Contains("%Month") Or gTargetPath.Contains("%MM")
+                parseMonth = gTargetPath.Contains("%Month") Or gTargetPath.Contains("%MM") Or gTargetPath.Contains("%mm")
                 parseYear = gTargetPath.Contains("%Year")
                 parseUser = gTargetPath.Contains("%User")
                 parseTargetPath = parseDay Or parseWeek Or parseMonth Or parseYear Or parseUser
@@ -410,14 +410,15 @@ Public Class TaskConfiguration
         End If
 
         Dim tmppath As String = aPath
+        ' The day name goes first, as its token holds the day number's.
+        If parseDay Then tmppath = tmppath.Replace("%ddd", Now.ToString("ddd")).Replace("%DDD", Now.ToString("ddd"))
         If parseDay Then tmppath = tmppath.Replace("%dd", Now.ToString("dd"))
-        If parseDay Then tmppath = tmppath.Replace("%ddd", Now.ToString("ddd"))
         If parseDay Then tmppath = tmppath.Replace("%Day", Now.ToString("dddd"))
 
-        If parseWeek Then tmppath = tmppath.Replace("%Week", Format(Now, "ww"))
+        If parseWeek Then tmppath = tmppath.Replace("%Week", CStr(DatePart(DateInterval.WeekOfYear, Now)))
 
         If parseMonth Then tmppath = tmppath.Replace("%Month", Format(Now, "MMMM"))
-        If parseMonth Then tmppath = tmppath.Replace("%mm", Format(Now, "MM"))
+        If parseMonth Then tmppath = tmppath.Replace("%mm", Format(Now, "MM")).Replace("%MM", Format(Now, "MM"))
 
         If parseYear Then tmppath = tmppath.Replace("%Year", Format(Now, "yyyy"))
 
@@ -819,6 +820,8 @@ Public Class TaskConfiguration
         If Not gOldConfigFile = "" And Not gConfigFile = gOldConfigFile Then
             IO.File.Delete(App.getConfigPath() & App.getPathSeperator() & gOldConfigFile)
         End If
+        ' The file now stands under this name, so a later rename removes this file in turn.
+        gOldConfigFile = gConfigFile
         If Not aSilent Then
             NotificationManager.NotifyInfo(gName, "Configuration is saved.", False)
         End If
@@ -891,7 +894,7 @@ Public Class TaskConfiguration
                 ' With Option Strict Off, this string is converted to Integer implicitly. A
                 ' non-numeric value throws, which the inner Catch reports as a corrupt config.
                 gBackupDelay = readXmlProperty("BackupDelay", "3")
-                gTargetPath = gXmlConfig.GetElementsByTagName("Target")(0).InnerText
+                TargetPath = gXmlConfig.GetElementsByTagName("Target")(0).InnerText
                 gPreserveDirStructure = yesNoToBoolean(readXmlProperty("PreserveDirStruct", "Y"))
                 gTarget.preserveDirStruct = gPreserveDirStructure
 
@@ -945,7 +948,7 @@ Public Class TaskConfiguration
                 ElseIf lCopyModeStr = "None" Then
                     gCopyMode = App.CopyMode.None
                 Else
-                    Throw New Exception("Unsupported BackLogMode " & gXmlConfig.GetElementsByTagName("BackLogMode")(0).InnerText)
+                    Throw New Exception("Unsupported BackLogMode " & lCopyModeStr)
                 End If
 
                 ' When the element is absent, the default of 64 is used.

@@ -3,7 +3,7 @@ Imports System.Windows.Forms
 Imports System.IO
 
 ''' <summary>
-''' Holds the per-folder filters of one task. Fill it with load or addFilter, set basePath, call
+''' Holds the per-folder filters of one task. Set basePath, fill it with load or addFilter, call
 ''' prepare, then call match per file. Before prepare no folder is in the match list, so match leaves
 ''' every file out.
 ''' </summary>
@@ -184,25 +184,25 @@ Public Class TaskFilter
     ' Parameters   : 
     '-----------------------------------------------------------------------
     Public Sub save()
-        ' Each save builds a fresh document and drops the previous one.
+        ' Each save builds a fresh document and drops the previous one. It is written as load
+        ' reads it: a "directory" under "filter" for every folder, with "name", "include" and
+        ' "exclude" in it.
         gXmlFilter = New Xml.XmlDocument
 
         Dim lFilterNode As Xml.XmlElement = gXmlFilter.createElement("filter")
         Dim lDefaultNode As Xml.XmlElement = gXmlFilter.createElement("Default")
         lFilterNode.AppendChild(lDefaultNode)
-        Dim lDirNode As Xml.XmlElement = gXmlFilter.createElement("Directories")
-        lFilterNode.AppendChild(lDirNode)
 
         If getDirList() IsNot Nothing Then
             For Each lFilterDir As TaskFilter_dir In getDirList()
-                addSubDir(lFilterDir, lDirNode)
+                addSubDir(lFilterDir, lFilterNode)
             Next
         End If
 
         gXmlFilter.AppendChild(lFilterNode)
 
         ' Write errors are not caught here and reach the caller.
-        gXmlFilter.save(App.getConfigPath() & App.getPathSeperator() & gName)
+        gXmlFilter.save(App.getConfigPath() & App.getPathSeperator() & App.getFilterName(gName))
     End Sub
 
     '-----------------------------------------------------------------------
@@ -211,10 +211,10 @@ Public Class TaskFilter
     ' Parameters   : 
     '-----------------------------------------------------------------------
     Private Sub addSubDir(ByVal aFilterDir As TaskFilter_dir, ByVal aFilterNode As Xml.XmlElement)
-        Dim lDirNode As Xml.XmlElement = gXmlFilter.createElement("Directory")
+        Dim lDirNode As Xml.XmlElement = gXmlFilter.createElement("directory")
         aFilterNode.AppendChild(lDirNode)
 
-        Dim lNameNode As Xml.XmlElement = gXmlFilter.createElement("Name")
+        Dim lNameNode As Xml.XmlElement = gXmlFilter.createElement("name")
         lDirNode.AppendChild(lNameNode)
         ' Names go into CDATA sections, so characters such as & and < in masks are stored without
         ' entity escaping.
@@ -234,12 +234,10 @@ Public Class TaskFilter
         'add the filters secion
         addDirFilters(aFilterDir, lDirNode)
 
-        Dim lDirsNode As Xml.XmlElement = gXmlFilter.createElement("Directories")
-        lDirNode.AppendChild(lDirsNode)
-
+        ' Subfolders are listed beside their folder, as load reads no nesting.
         If aFilterDir.getSubDirs() IsNot Nothing Then
             For Each lSubDir As TaskFilter_dir In aFilterDir.getSubDirs()
-                addSubDir(lSubDir, lDirsNode)
+                addSubDir(lSubDir, aFilterNode)
             Next
         End If
 
@@ -251,13 +249,10 @@ Public Class TaskFilter
     ' Parameters   : 
     '-----------------------------------------------------------------------
     Private Sub addDirFilters(ByVal aFilterDir As TaskFilter_dir, ByVal aDirNode As Xml.XmlElement)
-        Dim lFiltersNode As Xml.XmlElement = gXmlFilter.createElement("filters")
-        aDirNode.AppendChild(lFiltersNode)
-
         If aFilterDir.getIncludeFileFilters() IsNot Nothing Then
             For Each lFileFilter As TaskFilter_file In aFilterDir.getIncludeFileFilters()
-                Dim lIncludeNode As Xml.XmlElement = gXmlFilter.createElement("Include")
-                lFiltersNode.AppendChild(lIncludeNode)
+                Dim lIncludeNode As Xml.XmlElement = gXmlFilter.createElement("include")
+                aDirNode.AppendChild(lIncludeNode)
 
                 Dim lNameValue As Xml.XmlCDataSection = gXmlFilter.createCDataSection(lFileFilter.name)
                 lIncludeNode.AppendChild(lNameValue)
@@ -266,8 +261,8 @@ Public Class TaskFilter
 
         If aFilterDir.getExcludeFileFilters() IsNot Nothing Then
             For Each lFileFilter As TaskFilter_file In aFilterDir.getExcludeFileFilters()
-                Dim lExcludeNode As Xml.XmlElement = gXmlFilter.createElement("Exclude")
-                lFiltersNode.AppendChild(lExcludeNode)
+                Dim lExcludeNode As Xml.XmlElement = gXmlFilter.createElement("exclude")
+                aDirNode.AppendChild(lExcludeNode)
 
                 Dim lNameValue As Xml.XmlCDataSection = gXmlFilter.createCDataSection(lFileFilter.name)
                 lExcludeNode.AppendChild(lNameValue)
@@ -321,6 +316,8 @@ Public Class TaskFilter
             Throw New Exception("Path seperator not set!!")
         End If
 
+        ' Built anew, so a second prepare after a reload keeps no folders of the first.
+        gFilterDirList.Clear()
         If gDirList IsNot Nothing Then
             For lIndex As Integer = 0 To gDirList.Count - 1
                 ' Only the top-level folders are prepared, each with the separator as parent path.

@@ -44,9 +44,8 @@ Public Class TaskFilter_file
         End Get
         Set(ByVal thisInclude As Boolean)
             gInclude = thisInclude
-            ' On a hit match reports 1 after include has been set and -1 after exclude has been
-            ' set.
-            gMask = 1
+            ' On a hit match reports 1 for an include mask and -1 for an exclude mask.
+            If thisInclude Then gMask = 1 Else gMask = -1
         End Set
     End Property
 
@@ -57,7 +56,7 @@ Public Class TaskFilter_file
         End Get
         Set(ByVal thisExclude As Boolean)
             gInclude = Not thisExclude
-            gMask = -1
+            If thisExclude Then gMask = -1 Else gMask = 1
         End Set
     End Property
     'get the mask 
@@ -122,12 +121,12 @@ Public Class TaskFilter_file
         ' This is an optional single subfolder: any characters except the separator, then a
         ' backslash.
         lPath = "([\u0000-\uFFFF-[" & lPathSeperator & gPathSeperator & "]]*\\)?"
-        lPattern = lFullPath.Replace("\", "\\").Replace(".", "\.").Replace("$", "\$") & lPath
-        ' "*.*" becomes "*" first so it also matches names without a dot. The backslash is
-        ' replaced before the wildcards expand, because their classes bring in backslashes that
-        ' must stay single. "*" spans separators, so "*.txt" matches at any depth, and "?" matches
+        lPattern = Regex.Escape(lFullPath) & lPath
+        ' "*.*" becomes "*" first so it also matches names without a dot. A backslash in the mask
+        ' becomes the separator, every other character stands for itself, and then the escaped
+        ' wildcards expand. "*" spans separators, so "*.txt" matches at any depth, and "?" matches
         ' zero or one character.
-        lFileMask = gName.Replace("*.*", "*").Replace("\", "" & lPathSeperator & gPathSeperator & "").Replace(".", "\.").Replace("$", "\$").Replace("*", "[\u0000-\uFFFF]*").Replace("?", "[\u0000-\uFFFF]?")
+        lFileMask = Regex.Escape(gName.Replace("*.*", "*").Replace("\", gPathSeperator)).Replace("\*", "[\u0000-\uFFFF]*").Replace("\?", "[\u0000-\uFFFF]?")
         lPath = "^" & lPattern & lFileMask & "$"
 
         gRegex = New Regex(lPath, RegexOptions.IgnoreCase)
@@ -137,8 +136,8 @@ Public Class TaskFilter_file
             ' For "*\bin" the first pattern needs a folder between the prefix and "bin", so
             ' "C:\d\bin" itself fails. This pattern drops "*\" and the subfolder part to cover
             ' that case.
-            lPattern = lFullPath.Replace("\", "\\").Replace(".", "\.").Replace("$", "\$")
-            lFileMask = gName.Substring(2).Replace("*.*", "*").Replace("\", "" & lPathSeperator & gPathSeperator & "").Replace(".", "\.").Replace("$", "\$").Replace("*", "[\u0000-\uFFFF]*").Replace("?", "[\u0000-\uFFFF]?")
+            lPattern = Regex.Escape(lFullPath)
+            lFileMask = Regex.Escape(gName.Substring(2).Replace("*.*", "*").Replace("\", gPathSeperator)).Replace("\*", "[\u0000-\uFFFF]*").Replace("\?", "[\u0000-\uFFFF]?")
             lPath = "^" & lPattern & lFileMask & "$"
 
             gRegex2 = New Regex(lPath, RegexOptions.IgnoreCase)

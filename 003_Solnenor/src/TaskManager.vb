@@ -129,6 +129,7 @@ Public Class TaskManager
                         Dim lNewFcm As FileChangeMonitorV2 = Me.loadTask(App.getConfigFile(pConfig.Name), False)
                         Me.lvTasks.Items.Remove(lFcm.visualizer)
                         lFcm.shutdown(TaskConfiguration.ActionModes.Requested, False)
+                        dropTask(lFcm)
                         lFcm = Nothing
                     End If
                 End If
@@ -238,6 +239,7 @@ Public Class TaskManager
         For Each lFcm As FileChangeMonitorV2 In lRemovedObjects
             'this object was not reloaded, thus shut down!
             lFcm.shutdown(TaskConfiguration.ActionModes.Requested, False)
+            dropTask(lFcm)
             lFcm = Nothing
         Next
 
@@ -304,7 +306,7 @@ Public Class TaskManager
 #Region "Handlers"
 
     Private Sub NotifyHandler(ByVal pName As String, ByVal pMessage As String, ByVal pType As System.Windows.Forms.ToolTipIcon)
-        RaiseEvent Notify("Profile " & pName & ": " & pMessage, System.Windows.Forms.ToolTipIcon.Error)
+        RaiseEvent Notify("Profile " & pName & ": " & pMessage, pType)
     End Sub
 
     ''' <summary>
@@ -370,7 +372,7 @@ Public Class TaskManager
             If lConfirmed = True Then
 
                 If gCurrentFcm.delete(True) = True Then
-                    gTasks.Remove(gCurrentFcm)
+                    dropTask(gCurrentFcm)
                     Me.lvTasks.Items.Remove(gCurrentFcm.visualizer)
                     Me.Controls.Remove(gCurrentFcm)
                     Me.gCurrentFcm = Nothing
@@ -420,6 +422,17 @@ Public Class TaskManager
 
     End Sub
 
+    ''' <summary>
+    ''' Undoes loadTask and addTask for a monitor that is shut down, so it neither stays listed nor
+    ''' keeps raising events here.
+    ''' </summary>
+    Private Sub dropTask(ByVal fcm As FileChangeMonitorV2)
+        RemoveHandler fcm.Notify, AddressOf Me.NotifyHandler
+        RemoveHandler fcm.Selected, AddressOf Me.SelectionHandler
+        RemoveHandler Me.doCopyAll, AddressOf fcm.processCopyAll
+        Me.gTasks.Remove(fcm)
+    End Sub
+
 
     Private Sub init()
         getInstance = Me
@@ -437,8 +450,9 @@ Public Class TaskManager
     End Sub
 
     ''' <summary>
-    ''' Every configuration is saved with a backup, even when the patch changed nothing. Default
-    ''' filters are written only when the filter file is missing, so existing filters are kept.
+    ''' Every configuration that loads is saved with a backup, even when the patch changed
+    ''' nothing. Default filters are written only when the filter file is missing, so existing
+    ''' filters are kept.
     ''' </summary>
     Public Shared Sub UpgradeAllTasks()
         If Not IO.Directory.Exists(App.getConfigPath) Then IO.Directory.CreateDirectory(App.getConfigPath)
@@ -449,7 +463,8 @@ Public Class TaskManager
 
         For Each lFileName As String In lFiles
             lConfig = New TaskConfiguration(IO.Path.GetFileName(lFileName))
-            lConfig.loadConfig()
+            ' A file that cannot be loaded is left as it is, not saved over with defaults.
+            If Not lConfig.loadConfig() Then Continue For
             Patch_v167(lConfig) '**make modifications where required
             lConfig.saveConfig(True) '**save config and create backup of config file
             Dim lFilterPath As String = App.getConfigPath & App.getPathSeperator & App.getFilterName(lConfig.Name)

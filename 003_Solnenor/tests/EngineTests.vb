@@ -298,6 +298,8 @@ Public Class EngineTests
         Assert.Equal("r", readOrNothing(kept("new.txt")))
         Assert.Equal("u", readOrNothing(kept("u.txt")))
         Assert.False(IO.File.Exists(kept("old.txt")))
+        ' a file renamed before any copy of it was made is copied in
+        Assert.Equal(Enums.BackupResult.processed, gFcm.config.target.doRename(src("never.txt"), src("u.txt")))
     End Sub
 
     <Fact>
@@ -348,6 +350,10 @@ Public Class EngineTests
             Threading.Thread.Sleep(500)
             src("a.txt", "a")
             waitFor(Function() IO.File.Exists(Path.Combine(gTarget, "a.txt")), "the flat backup")
+            ' a later reload of the list keeps the new monitor, not the one it replaced
+            lManager.loadTasks()
+            Assert.Same(gFcm, lList.Items(0).Tag)
+            Assert.True(gFcm.running)
         End Using
     End Sub
 
@@ -391,6 +397,12 @@ Public Class EngineTests
         lManager.addRequest("/a", "", FileProperties.BackupAction.Delete)
         lManager.addRequest("/a", "", FileProperties.BackupAction.Update)
         Assert.Equal(3, lManager.validationsPending)
+        ' once the loop has moved it on and the queue was cleared, a repeat is a request of its own
+        lManager.getQueueList.AddRange(lManager.getEvalList)
+        lManager.getEvalList.Clear()
+        lManager.clearAll(True)
+        lManager.addRequest("/a", "", FileProperties.BackupAction.Update)
+        Assert.Equal(1, lManager.validationsPending)
     End Sub
 
     <Fact>
@@ -408,5 +420,57 @@ Public Class EngineTests
         Assert.True(gFcm.config.loadFilters())
         Assert.True(gFcm.config.Filter.match(src("a.txt")))
         Assert.False(gFcm.config.Filter.match(src("b.png")))
+        ' brackets and plus signs in folder and mask names stand for themselves
+        IO.File.WriteAllText(App.getFilterFile(gName), "<filter><directory><name></name><include>*.*</include><exclude>c+(1).txt</exclude></directory>" &
+                             "<directory><name>p (x86)+[1]</name><include>*.doc</include><exclude>*.*</exclude></directory></filter>")
+        Assert.True(gFcm.config.loadFilters())
+        Dim lFilter As TaskFilter = gFcm.config.Filter
+        Assert.False(lFilter.match(src("c+(1).txt")))
+        Assert.False(lFilter.match(src("p (x86)+[1]/b.txt")))
+        Assert.True(lFilter.match(src("p (x86)+[1]/b.doc")))
+        ' saved, it loads again as it was
+        IO.File.Delete(App.getFilterFile(gName))
+        lFilter.save()
+        Assert.True(lFilter.load() And lFilter.prepare())
+        Assert.Equal(2, lFilter.getDirList.Count)
+        Assert.False(lFilter.match(src("p (x86)+[1]/b.txt")))
+        ' prepared after a reload, it keeps no folder of the earlier load
+        IO.File.WriteAllText(App.getFilterFile(gName), "<filter><directory><name></name><include>*.*</include></directory></filter>")
+        Assert.True(lFilter.load() And lFilter.prepare())
+        Assert.True(lFilter.match(src("p (x86)+[1]/b.txt")))
+        ' a mask turned to excluding leaves its files out
+        Dim lMask As New TaskFilter_file("*.txt") With {.pathSeperator = Path.DirectorySeparatorChar, .include = False}
+        lMask.prepare(gSource)
+        Assert.Equal(-1, lMask.match(src("a.txt")))
+    End Sub
+
+    <Fact>
+    Public Sub SavedTaskExpandsItsTargetPlaceholdersAndKeepsOneFileThroughRenames()
+        saveTask(Sub(c) c.TargetPath = App.formattedPath(gTarget) & "%Year-%mm-%MM-%dd-%DDD-%ddd-%Week")
+        Dim lConfig As New TaskConfiguration(App.getConfigName(gName))
+        Assert.True(lConfig.loadConfig())
+        Dim lExpanded As String = App.formattedPath(gTarget) & Now.ToString("yyyy-MM-MM-dd-ddd-ddd-") & DatePart(DateInterval.WeekOfYear, Now)
+        Assert.Equal(lExpanded, lConfig.TargetPath)
+        Assert.Equal(lExpanded, lConfig.target.basePath)
+        ' renamed and named back, the task stands under its own name only
+        Try
+            lConfig.Name = gName & "b"
+            lConfig.saveConfig(True)
+            lConfig.Name = gName
+            lConfig.saveConfig(True)
+            Assert.False(IO.File.Exists(App.getConfigFile(gName & "b")))
+        Finally
+            Microsoft.Win32.Registry.CurrentUser.DeleteSubKeyTree("Software\Quaritec\Tasks\" & gName & "b", False)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub EncryptBadGivesBackShortAndLongTexts()
+        Dim lEncryption As New Encryption
+        Using New DialogAnswerer(DialogResult.OK)
+            For Each lText As String In {"abc", "a text of more than one block, forty-four."}
+                Assert.Equal(lText, lEncryption.DecryptBas(lEncryption.EncryptBad(lText)))
+            Next
+        End Using
     End Sub
 End Class
