@@ -444,13 +444,13 @@ Public Class App
 
     Public Shared Function getAppSerial() As String
         If gSerial IsNot Nothing Then
-            Return gSerial
+            Return gSerial.ToUpper
         End If
         gSerial = My.Settings.serial
         If gSerial = "NOTSET" Then
             Dim gNewSerial As Guid = Guid.NewGuid()
             gSerial = gNewSerial.ToString() & "-" & Now.Year & Now.Month & Now.Day & "-" & Now.Hour & Now.Minute & Now.Second
-            gSerial = gSerial.Substring(0, 48)
+            gSerial = Left(gSerial, 48)
             My.Settings.serial = gSerial
         End If
         Return gSerial.ToUpper
@@ -670,7 +670,7 @@ Public Class App
             ' Add config node if it is not present yet.
             If AppNode Is Nothing Then
                 Dim appElement As XmlElement = xmlDoc.CreateElement("Config")
-                AppNode.AppendChild(appElement)
+                AppNode = xmlDoc.DocumentElement.AppendChild(appElement)
             End If
 
             ' Get property node

@@ -14,6 +14,7 @@ Public Class FtpResource
             MsgBox("Connection test successful", MsgBoxStyle.Information, App.getDisplayName & " - Connection test")
         Catch vEx As Exception
             MsgBox("Connection test failed: " & vEx.Message, MsgBoxStyle.Critical, App.getDisplayName & " - Connection test")
+            Return False
         End Try
         Return True
     End Function

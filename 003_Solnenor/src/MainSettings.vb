@@ -406,10 +406,11 @@ Partial Public Class MainSettings : Inherits WorkSpace
                 MsgBox(output)
             End If
 
-            Dim reader As New StreamReader(client.OpenRead("http://www.vendor.example"))
             Dim trimChars() As Char = {ControlChars.Cr, ControlChars.Cr, ControlChars.Lf}
-            Dim a As String = reader.ReadToEnd.Trim(trimChars)
-            reader.Close()
+            Dim a As String
+            Using reader As New StreamReader(client.OpenRead("http://www.vendor.example"))
+                a = reader.ReadToEnd.Trim(trimChars)
+            End Using
 
             ' Success means the trimmed page is longer than 100 characters. For example, a
             ' 40-character reply counts as a failure even without an exception.

@@ -55,8 +55,10 @@ Public Class NotificationManager
     ''' </summary>
     Public Shared Function addUrgentRequest(ByVal aNotificationRequest As NotificationRequest) As NotificationRequest
         aNotificationRequest.Type = NotificationRequest.NotifyType.UrgentRequest
-        gRequestList.Insert(0, aNotificationRequest)
-        start()
+        SyncLock notifyLock
+            gRequestList.Insert(0, aNotificationRequest)
+            start()
+        End SyncLock
         Return aNotificationRequest
     End Function
 
@@ -195,7 +197,7 @@ Public Class NotificationManager
         aNotifyRequest.origin = pOrigin
         aNotifyRequest.message = pMessage
         aNotifyRequest.delay = 7500
-        NotificationManager.addRequest(aNotifyRequest)
+        NotificationManager.addUrgentRequest(aNotifyRequest)
     End Sub
 
     Private Shared Sub notificationProcessor()
@@ -204,14 +206,22 @@ Public Class NotificationManager
         While (gRequestList.Count > 0)
             handleNotification()
         End While
-        gRunning = False
+        ' Under the lock of addRequest, so a request added after the last check starts a new
+        ' worker, here or there.
+        SyncLock notifyLock
+            gRunning = False
+            If gRequestList.Count > 0 Then start()
+        End SyncLock
     End Sub
 
     Private Shared Sub handleNotification()
         If gRequestList.Count = 0 Then Exit Sub
-        ' The request is read but left at index 0 while handlers run. It is removed only after the
-        ' event returns.
-        Dim aNotifyRequest As NotificationRequest = DirectCast(gRequestList(0), NotificationRequest)
+        ' The request is read but left in the queue while handlers run. It is removed only after
+        ' the event returns, as itself, since an urgent request may have gone before it meanwhile.
+        Dim aNotifyRequest As NotificationRequest
+        SyncLock notifyLock
+            aNotifyRequest = DirectCast(gRequestList(0), NotificationRequest)
+        End SyncLock
         ' Warning, Request and UrgentRequest keep this default icon.
         Dim aIcon As System.Windows.Forms.ToolTipIcon = ToolTipIcon.Warning
 
@@ -225,7 +235,9 @@ Public Class NotificationManager
             aIcon = ToolTipIcon.Error
         End If
         RaiseEvent Notify(aNotifyRequest.origin, aNotifyRequest.message, aIcon, aNotifyRequest)
-        If gRequestList.Count > 0 Then gRequestList.RemoveAt(0)
+        SyncLock notifyLock
+            gRequestList.Remove(aNotifyRequest)
+        End SyncLock
     End Sub
 
 End Class

@@ -14,9 +14,8 @@ Public Class SelfBackup
     End Function
 
     Public Shared Sub trySelfBackup(Optional ByVal aForce As Boolean = False)
-        ' A started background thread reports Background rather than Running, so both states are
-        ' checked to keep a second backup from starting while one is active.
-        If Not tBackupThread Is Nothing AndAlso (tBackupThread.ThreadState = Threading.ThreadState.Running Or tBackupThread.ThreadState = Threading.ThreadState.Background) Then
+        ' A backup thread that is still alive, running or waiting, keeps a second one from starting.
+        If Not tBackupThread Is Nothing AndAlso tBackupThread.IsAlive Then
             If aForce Then
                 NotificationManager.NotifyWarning("Solnenor! Backup", "Self restore is already running, please wait...", False)
             End If
@@ -108,9 +107,11 @@ Public Class SelfBackup
     ''' <summary>
     ''' The argument order sets the direction, so restore passes the backup folder as the source.
     ''' Each target folder is emptied first so files removed at the source do not linger. A missing
-    ''' source subfolder leaves its target empty.
+    ''' source subfolder leaves its target as it is, and a missing source is refused before anything
+    ''' is deleted.
     ''' </summary>
     Private Shared Sub doBackup(ByVal aSourcePath As String, ByVal aTargetPath As String)
+        If Not Directory.Exists(aSourcePath) Then Throw New DirectoryNotFoundException("No saved configuration in " & aSourcePath)
         If Not Directory.Exists(aTargetPath) Then
             Directory.CreateDirectory(aTargetPath)
         End If
@@ -121,14 +122,14 @@ Public Class SelfBackup
         If Not Directory.Exists(targetPath2) Then
             Directory.CreateDirectory(targetPath2)
         End If
-        deleteFiles(targetPath2)
+        If Directory.Exists(IO.Path.Combine(aSourcePath, "config")) Then deleteFiles(targetPath2)
         copyFiles(IO.Path.Combine(aSourcePath, "config"), targetPath2)
 
         Dim targetPath3 As String = IO.Path.Combine(aTargetPath, "groups")
         If Not Directory.Exists(targetPath3) Then
             Directory.CreateDirectory(targetPath3)
         End If
-        deleteFiles(targetPath3)
+        If Directory.Exists(IO.Path.Combine(aSourcePath, "groups")) Then deleteFiles(targetPath3)
         copyFiles(IO.Path.Combine(aSourcePath, "groups"), targetPath3)
     End Sub
     Private Shared Sub copyFiles(ByVal sourceFolder As String, ByVal targetFolder As String)

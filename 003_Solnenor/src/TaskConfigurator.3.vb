@@ -142,11 +142,6 @@ Partial Public Class TaskConfigurator
             cbPreserveDirStruct.Checked = False
             cbOnlyCopyIfNewer.Checked = False
             tbBackupDelay.Text = "3"
-            If gSelectedType = "FTP" Then
-                tbBufferDelay.Text = "300"
-            Else
-                tbBufferDelay.Text = "30"
-            End If
             loadGroups()
             cbStartup.Text = TaskConfiguration.StartModes.Automatic.ToString
             cbBufferSize.Text = TaskConfiguration.defaultBufferSize & " kB"
@@ -161,6 +156,12 @@ Partial Public Class TaskConfigurator
             Else
                 lvTypes.Items(0).Checked = True
                 setTaskType(lvTypes.Items(0).Tag.ToString, False)
+            End If
+            ' Only now that the type is set again after reset.
+            If gSelectedType = "FTP" Then
+                tbBufferDelay.Text = "300"
+            Else
+                tbBufferDelay.Text = "30"
             End If
             FilterConfigurator1.cbIncludeSubdirectories.Checked = True
             ' 11 is the default filter: file name, directory name and file size.

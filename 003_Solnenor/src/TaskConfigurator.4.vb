@@ -25,10 +25,8 @@ Partial Public Class TaskConfigurator
             For Each dtn As DirTreeNode In FilterConfigurator1.DirTree1.notAvailableDirs
                 If dtn.hasMasks Then addValidationWarning(dtn, ptnFilters, "Filter path does not exist: " & dtn.getPath())
             Next
-            ' Any unreachable filter directory fails the validation, even one without masks that
-            ' added no warning. The status text below counts tree entries, so it can say
-            ' "warnings" while this call still returns False.
-            r = True
+            ' An unreachable filter directory is a warning, not an error.
+            w = True
         End If
 
         'check if we are initializing
@@ -108,7 +106,7 @@ Partial Public Class TaskConfigurator
 
 
         'check if target <> subdir of source
-        If tbSourcePath.Text <> "" And InStr(tbTargetPath.Text, tbSourcePath.Text, CompareMethod.Text) > 0 Then
+        If tbSourcePath.Text <> "" And InStr(App.formattedPath(tbTargetPath.Text), App.formattedPath(tbSourcePath.Text), CompareMethod.Text) > 0 Then
             'target must not be a subdirectory of source
             addValidationError(tbTargetPath, ptnSourceTarget, "Target can not be subdirectory of source!") 'I18N
             r = True
@@ -119,9 +117,9 @@ Partial Public Class TaskConfigurator
         Try
             ' Dots and commas become "x" so that text like "2.5" or "1,000" makes CInt throw
             ' instead of being rounded or read with culture separators. Empty text also throws
-            ' InvalidCastException. Only that exception is caught here.
+            ' InvalidCastException, and a number too large for an Integer OverflowException.
             bdtest = CInt(tbBackupDelay.Text.Replace(".", "x").Replace(",", "x"))
-        Catch e As System.InvalidCastException
+        Catch e As Exception
             addValidationError(tbBackupDelay, ptnFileMonitor, "The backup delay must be an integer value!")
             r = True
         End Try
@@ -130,7 +128,7 @@ Partial Public Class TaskConfigurator
         Dim pt As Integer
         Try
             pt = CInt(tbRemotePort.Text.Replace(".", "x").Replace(",", "x"))
-        Catch e As System.InvalidCastException
+        Catch e As Exception
             addValidationError(tbRemotePort, ptnRemoteAccess, "The remote port must be an integer value!") 'i18n
             r = True
         End Try
@@ -139,7 +137,7 @@ Partial Public Class TaskConfigurator
         Dim bddtest As Integer
         Try
             bddtest = CInt(tbBufferDelay.Text.Replace(".", "x").Replace(",", "x"))
-        Catch e As System.InvalidCastException
+        Catch e As Exception
             addValidationError(tbBufferDelay, ptnSourceTargetAdv1, "The backlog delay must be an integer value!")
             r = True
         End Try
@@ -160,7 +158,7 @@ Partial Public Class TaskConfigurator
                 w = True
             End If
 
-        Catch e As System.InvalidCastException
+        Catch e As Exception
             addValidationError(tbBufferDelay, ptnSourceTargetAdv1, "The backlog delay must be an integer value!")
             r = True
         End Try
@@ -169,7 +167,7 @@ Partial Public Class TaskConfigurator
         Dim nvtest As Integer
         Try
             nvtest = CInt(tbNrOfVersions.Text.Replace(".", "x").Replace(",", "x"))
-        Catch e As System.InvalidCastException
+        Catch e As Exception
             addValidationError(tbNrOfVersions, ptnFileVersioning, "The number of versions must be an integer value!")
             r = True
         End Try
@@ -182,7 +180,7 @@ Partial Public Class TaskConfigurator
                 addValidationWarning(tbNrOfVersions, ptnFileVersioning, "The number of versions must be 0 or more, the value has been set to 0!")
                 w = True
             End If
-        Catch e As System.InvalidCastException
+        Catch e As Exception
             addValidationError(tbNrOfVersions, ptnFileVersioning, "The number of versions must be an integer value!")
             r = True
         End Try
@@ -299,10 +297,14 @@ Partial Public Class TaskConfigurator
 #Region "Drive Type Detection"
     ''' <summary>
     ''' Reads tbTargetPath and sets cbValidateTarget directly. When called off the UI thread, the
-    ''' whole method runs again through Invoke, so detection is repeated on the UI thread and only
-    ''' that pass sets the label. Any failure while reading the drive shows "Unknown".
+    ''' whole method runs through Invoke, so the controls are only touched on the UI thread. Any
+    ''' failure while reading the drive shows "Unknown".
     ''' </summary>
     Private Sub displayDriveTypeByWorker()
+        If Me.InvokeRequired Then
+            Me.Invoke(New MethodInvoker(AddressOf displayDriveTypeByWorker))
+            Exit Sub
+        End If
         Dim dt As String = "Unknown"
         If tbTargetPath.Text <> "" Then
             If gSelectedType = "FTP" Then
@@ -324,11 +326,7 @@ Partial Public Class TaskConfigurator
             dt = "Unknown"
         End If
 
-        If Me.InvokeRequired Then
-            Me.Invoke(New MethodInvoker(AddressOf displayDriveTypeByWorker))
-        Else
-            lbDriveType.Text = dt
-        End If
+        lbDriveType.Text = dt
     End Sub
 
     ''' <summary>

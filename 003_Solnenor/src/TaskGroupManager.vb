@@ -134,6 +134,7 @@ Public Class TaskGroupManager
 
             lvGroups.EndUpdate()
         Catch ex As Exception
+            lvGroups.EndUpdate()
             NotificationManager.NotifyFailure("TaskGroupManager", _
                 "Could not load groups: " & ex.Message, False)
         End Try
@@ -269,9 +270,11 @@ Public Class TaskGroupManager
         End If
         Dim itm As ListViewItem = lvGroups.SelectedItems.Item(0)
         ' Setting the name box text below raises TextChanged. This flag makes that handler skip
-        ' once, so selecting an item does not rewrite it.
+        ' it, so selecting an item does not rewrite it; it is cleared after, as an unchanged text
+        ' raises nothing.
         justSelected = True
         tbGroupName.Text = itm.Text
+        justSelected = False
         tbDescription.Text = itm.SubItems(1).Text
     End Sub
 

@@ -57,8 +57,11 @@ Module Update
         Dim lRemoteVersion As String
         Dim lCommandLine As String
         Dim lRemoteFile As String
-        lContents = sReader.ReadToEnd.Trim(New Char() {Chr(13), Chr(13), Chr(10)})
-        sReader.Close()
+        Try
+            lContents = sReader.ReadToEnd.Trim(New Char() {Chr(13), Chr(13), Chr(10)})
+        Finally
+            sReader.Close()
+        End Try
 
         If lContents <> "" Then
             lVersionComponents = Split(lContents, "|", , CompareMethod.Binary)

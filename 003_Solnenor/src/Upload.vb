@@ -49,11 +49,14 @@ Friend Module Upload
         Dim address As String = RemoteUri & sfile
 
         request = WebRequest.Create(address)
+        ' The retry goes through the proxy that App.getWebClient sets up for it.
+        Dim lWebClient As WebClient = App.getWebClient(useDefaultProxy)
+        If Not lWebClient Is Nothing Then request.Proxy = lWebClient.Proxy
 
         request.Method = "POST"
         request.ContentType = "application/x-www-form-urlencoded"
 
-        Dim postData As String = "data=" & data
+        Dim postData As String = "data=" & WebUtility.UrlEncode(data)
 
         postThis(request, postData)
 

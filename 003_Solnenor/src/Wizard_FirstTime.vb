@@ -121,6 +121,7 @@ Public NotInheritable Class Wizard_FirstTime
             rbStartup.Text = "Yes (Absolutely recommended)"
             cbRunForAll.Visible = False
         End If
+        cbRunForAll_SelectedIndexChanged(sender, e)
     End Sub
 
     Private Sub cbRunForAll_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles cbRunForAll.SelectedIndexChanged
@@ -134,7 +135,7 @@ Public NotInheritable Class Wizard_FirstTime
     End Sub
     Private Sub rbStartup_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles rbStartup.CheckedChanged
         If rbStartup.Checked Then
-            cbRunForAll.Visible = True
+            cbRunForAll.Visible = rbExpert.Checked
         Else
             cbRunForAll.Visible = False
         End If

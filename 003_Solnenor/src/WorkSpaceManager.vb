@@ -69,6 +69,8 @@ Public Class WorkSpaceManager
             ' first tab, the Task list.
             Try
                 WorkPages.TabPages.Remove(tpSolnenorNews)
+                ' The tab and its browser are built anew when news is switched on again.
+                tpSolnenorNews.Dispose()
                 WorkPages.SelectedIndex = 0
             Catch ex As Exception
                 'nothing
@@ -175,6 +177,7 @@ Public Class WorkSpaceManager
 
         If Not aTab Is Nothing Then
             WorkPages.TabPages.Remove(aTab)
+            aTab.Dispose()
         End If
 
         'after removing we reload the groups
@@ -330,13 +333,14 @@ Public Class WorkSpaceManager
         Dim aConfig = aFcm.config
         gNewTaskNameCounter += 1
 
-        ' Same key as GetTaskInfo. An open info tab for this task is reused as it is, not switched
-        ' to restore mode.
+        ' Same key as GetTaskInfo. An open info tab for this task is reused and switched to
+        ' restore mode.
         Dim PAGE_NAME As String = "INFO_TASK_" & aConfig.Name
         PAGE_NAME = PAGE_NAME.Replace(" ", "_")
 
         If WorkPages.TabPages.ContainsKey(PAGE_NAME) Then
             'show task configuration
+            DirectCast(WorkPages.TabPages(PAGE_NAME).Tag, TaskInfo).initialize(WorkSpace.initMode.Restore)
             selectTab(WorkPages.TabPages(PAGE_NAME))
 
         Else
@@ -385,6 +389,7 @@ Public Class WorkSpaceManager
         If WorkPages.TabPages.ContainsKey(PAGE_NAME) Then
             Dim aTab As TabPage = WorkPages.TabPages(PAGE_NAME)
             WorkPages.TabPages.Remove(aTab)
+            aTab.Dispose()
         End If
     End Sub
 
@@ -448,6 +453,7 @@ Public Class WorkSpaceManager
         If WorkPages.TabPages.ContainsKey(PAGE_NAME) Then
             Dim aTab As TabPage = WorkPages.TabPages(PAGE_NAME)
             WorkPages.TabPages.Remove(aTab)
+            aTab.Dispose()
         End If
     End Sub
 
@@ -464,6 +470,7 @@ Public Class WorkSpaceManager
         If WorkPages.TabPages.ContainsKey(PAGE_NAME) Then
             Dim aTab As TabPage = WorkPages.TabPages(PAGE_NAME)
             WorkPages.TabPages.Remove(aTab)
+            aTab.Dispose()
         End If
     End Sub
 
@@ -521,6 +528,7 @@ Public Class WorkSpaceManager
         If WorkPages.TabPages.ContainsKey(PAGE_NAME) Then
             Dim aTab As TabPage = WorkPages.TabPages(PAGE_NAME)
             WorkPages.TabPages.Remove(aTab)
+            aTab.Dispose()
         End If
     End Sub
 
@@ -563,6 +571,7 @@ Public Class WorkSpaceManager
         If WorkPages.TabPages.ContainsKey(PAGE_NAME) Then
             Dim aTab As TabPage = WorkPages.TabPages(PAGE_NAME)
             WorkPages.TabPages.Remove(aTab)
+            aTab.Dispose()
         End If
     End Sub
 
@@ -608,6 +617,7 @@ Public Class WorkSpaceManager
         If WorkPages.TabPages.ContainsKey(PAGE_NAME) Then
             Dim aTab As TabPage = WorkPages.TabPages(PAGE_NAME)
             WorkPages.TabPages.Remove(aTab)
+            aTab.Dispose()
         End If
     End Sub
 

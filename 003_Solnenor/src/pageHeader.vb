@@ -20,18 +20,19 @@ Public Class pageHeader
     End Sub
 
     ''' <summary>
-    ''' The last image passed to setImage; the error, warning and help setters all reapply it.
+    ''' The last image passed to setImage; setMessage reapplies it. The error, warning and help
+    ''' setters show their icons from pageHeaderImages.
     ''' </summary>
     Dim gImage As Image
 
     Public Sub setErrorImage()
-        tsLabel.Image = gImage
+        tsLabel.Image = pageHeaderImages.Images("Error.ico")
     End Sub
     Public Sub setWarnImage()
-        tsLabel.Image = gImage
+        tsLabel.Image = pageHeaderImages.Images("Warning.ico")
     End Sub
     Public Sub setHelpImage()
-        tsLabel.Image = gImage
+        tsLabel.Image = pageHeaderImages.Images("Help.ico")
     End Sub
     Public Sub setImage(ByVal aImage As Image)
         gImage = aImage

@@ -325,6 +325,9 @@ Public Class TaskInfo
         Else
             tbBacklogReasons.Text = "There are currently no backlog files for this task."
         End If
+        ' A load that this one interrupted, still pumping messages in its loop, stops when it
+        ' goes on, so it adds no files a second time.
+        gAbortBacklogLoading = True
     End Sub
 
     Private Sub lvBackLog_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles lvBackLog.SelectedIndexChanged

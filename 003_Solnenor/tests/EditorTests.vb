@@ -11,6 +11,20 @@ Public Class EditorTests
         Next
     End Sub
 
+    Private Shared Function errors(ByVal aEditor As TaskConfigurator) As List(Of String)
+        Dim lErrors As New List(Of String)
+        For Each lNode As TreeNode In aEditor.tvErrors.Nodes
+            For Each lEntry As TreeNode In lNode.Nodes
+                lErrors.Add(lEntry.Text)
+            Next
+        Next
+        Return lErrors
+    End Function
+
+    Private Shared Sub invoke(ByVal aTarget As Object, ByVal aMethod As String, ParamArray aArguments() As Object)
+        aTarget.GetType.GetMethod(aMethod, BindingFlags.Instance Or BindingFlags.NonPublic, Nothing, Type.GetTypeArray(aArguments), Nothing).Invoke(aTarget, aArguments)
+    End Sub
+
     <Fact>
     Public Sub EditorAsksBeforeValidateTargetGoesOffAndRechecksAnEditedDelay()
         Dim lEditor As New TaskConfigurator()
@@ -22,13 +36,78 @@ Public Class EditorTests
         Assert.True(lEditor.cbValidateTarget.Checked)
 
         lEditor.tbBackupDelay.Text = "2.5"
-        Dim lErrors As New List(Of String)
-        For Each lNode As TreeNode In lEditor.tvErrors.Nodes
-            For Each lEntry As TreeNode In lNode.Nodes
-                lErrors.Add(lEntry.Text)
-            Next
-        Next
-        Assert.Contains("The backup delay must be an integer value!", lErrors)
+        Assert.Contains("The backup delay must be an integer value!", errors(lEditor))
+        lEditor.tbBackupDelay.Text = "99999999999"
+        Assert.Contains("The backup delay must be an integer value!", errors(lEditor))
+    End Sub
+
+    <Fact>
+    Public Sub TargetBesideTheSourceIsNoSubfolderOfIt()
+        Dim lEditor As New TaskConfigurator()
+        lEditor.initialize(WorkSpace.initMode.Create)
+        Dim lSource As String = Path.Combine(Path.GetTempPath(), "data")
+        lEditor.tbSourcePath.Text = lSource
+        lEditor.tbTargetPath.Text = lSource & "2"
+        lEditor.verifyTask(TaskConfigurator.ValidateMode.save)
+        Assert.DoesNotContain("Target can not be subdirectory of source!", errors(lEditor))
+        lEditor.tbTargetPath.Text = Path.Combine(lSource, "2")
+        lEditor.verifyTask(TaskConfigurator.ValidateMode.save)
+        Assert.Contains("Target can not be subdirectory of source!", errors(lEditor))
+    End Sub
+
+    ''' <summary>
+    ''' The masks of the folder list as they are stored on its node; a row is edited as the list
+    ''' reports an ended label edit.
+    ''' </summary>
+    <Fact>
+    Public Sub FilterListAddsRenamesAndDeletesTheMasksOfItsFolder()
+        Dim lSource As String = Path.Combine(Path.GetTempPath(), "filterlist-" & Guid.NewGuid.ToString("N"), "data")
+        Dim lTask As String = "FilterList " & Guid.NewGuid.ToString("N").Substring(0, 8)
+        ' the subfolder has the name of its parent
+        Directory.CreateDirectory(Path.Combine(lSource, "data"))
+        Directory.CreateDirectory(App.getConfigPath)
+        IO.File.WriteAllText(App.getFilterFile(lTask), "<filter><directory><name></name><include>*.*</include></directory>" &
+                             "<directory><name>data</name><include>*.doc</include></directory></filter>")
+        Try
+            Using lForm As New Form, lFilters As New FilterConfigurator
+                lForm.Controls.Add(lFilters)
+                lForm.Show()
+                ' before a folder is loaded only the designer's sample rows are listed
+                lFilters.lvDirIncMasks.Items(0).Selected = True
+                invoke(lFilters, "deleteIncludeMask")
+                lFilters.initialize(True)
+                lFilters.sourcePath = lSource
+                lFilters.taskName = lTask
+                lFilters.loadFilters(True)
+                Dim lRoot As DirTreeNode = lFilters.DirTree1.Nodes(0)
+                Assert.Equal({"*.*"}, lRoot.includeMasks.ToArray)
+                Assert.Equal({"*.doc"}, DirectCast(lRoot.Nodes(0), DirTreeNode).includeMasks.ToArray)
+
+                For Each lList As ListView In {lFilters.lvDirIncMasks, lFilters.lvDirExcMasks}
+                    Dim lKind As String = If(lList Is lFilters.lvDirIncMasks, "Include", "Exclude")
+                    Dim lMasks As Func(Of Object()) = Function() If(lList Is lFilters.lvDirIncMasks, lRoot.includeMasks, lRoot.excludeMasks).ToArray
+                    invoke(lFilters, "add" & lKind & "Mask")
+                    Dim lRow As ListViewItem = lList.Items(lList.Items.Count - 1)
+                    invoke(lFilters, "lvDir" & lKind.Substring(0, 3) & "Masks_AfterLabelEdit", lList, New LabelEditEventArgs(lRow.Index, "*.txt"))
+                    invoke(lFilters, "lvDir" & lKind.Substring(0, 3) & "Masks_AfterLabelEdit", lList, New LabelEditEventArgs(lRow.Index, "*.log"))
+                    Assert.Contains("*.log", lMasks())
+                    Assert.DoesNotContain("*.txt", lMasks())
+                    lList.SelectedItems.Clear()
+                    lRow.Selected = True
+                    invoke(lFilters, "delete" & lKind & "Mask")
+                    Assert.DoesNotContain("*.log", lMasks())
+                Next
+
+                ' a right click on empty space leaves no folder selected; the last row still goes
+                lFilters.DirTree1.SelectedNode = Nothing
+                lFilters.lvDirIncMasks.Items(0).Selected = True
+                invoke(lFilters, "deleteIncludeMask")
+                Assert.Equal(0, lFilters.lvDirIncMasks.Items.Count)
+            End Using
+        Finally
+            IO.File.Delete(App.getFilterFile(lTask))
+            Directory.Delete(Path.GetDirectoryName(lSource), True)
+        End Try
     End Sub
 
     <Fact>

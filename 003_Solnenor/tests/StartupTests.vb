@@ -115,6 +115,9 @@ Public Class StartupTests
         IO.File.WriteAllText(App.getConfigFile("UpgradeProbe"), "<Config><Name>UpgradeProbe</Name><Description/><ValidationId/>" &
             "<Source>" & gRoot & "</Source><SUsr>user</SUsr><IncludeSubDirs>N</IncludeSubDirs><Target>" & gRoot & "</Target>" &
             "<Filter/><StartMode>Manual</StartMode></Config>")
+        ' one that cannot be loaded is not saved over
+        Const Broken As String = "<Config><Type>GENERAL</Type></Config>"
+        IO.File.WriteAllText(App.getConfigFile("Broken"), Broken)
         App.setAppStatus("running")
         NotificationManager.getLastMessages().Clear()
         Try
@@ -125,6 +128,7 @@ Public Class StartupTests
             Assert.Equal(App.getAppVersion, App.getProperty("version", ""))
             Assert.False(App.isFirstTime)
             Assert.Contains(NotificationManager.getLastMessages().ToArray(), Function(m) CStr(m).Contains("was not ended properly"))
+            Assert.Equal(Broken, IO.File.ReadAllText(App.getConfigFile("Broken")))
         Finally
             Microsoft.Win32.Registry.CurrentUser.DeleteSubKeyTree("Software\Quaritec\Tasks\UpgradeProbe", False)
         End Try
@@ -159,6 +163,33 @@ Public Class StartupTests
             Next
             Assert.Equal(lMessages, lRaised)
         Finally
+            RemoveHandler NotificationManager.Notify, lHandler
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub UrgentRequestGoesNextAndTheOneShowingIsNotRaisedAgain()
+        Info.initialize()
+        Dim lRaised As New List(Of String)
+        Dim lShowing As New Threading.ManualResetEvent(False), lGoOn As New Threading.ManualResetEvent(False)
+        Dim lHandler As NotificationManager.NotifyEventHandler = Sub(aName, aMessage, aType, aRequest)
+                                                                     If aName <> "Probe" Then Exit Sub
+                                                                     lRaised.Add(aMessage)
+                                                                     lShowing.Set()
+                                                                     lGoOn.WaitOne(10000)
+                                                                 End Sub
+        AddHandler NotificationManager.Notify, lHandler
+        Try
+            NotificationManager.NotifyInfo("Probe", "first")
+            Assert.True(lShowing.WaitOne(10000))
+            NotificationManager.NotifyInfo("Probe", "second")
+            NotificationManager.NotifyUrgentRequest("Probe", "urgent", New NotificationRequest(NotificationRequest.NotifyType.Request, Nothing, Nothing))
+            lGoOn.Set()
+            Assert.True(TestHost.waitFor(Function() lRaised.Count >= 3))
+            Threading.Thread.Sleep(500)
+            Assert.Equal({"first", "urgent", "second"}, lRaised)
+        Finally
+            lGoOn.Set()
             RemoveHandler NotificationManager.Notify, lHandler
         End Try
     End Sub
@@ -203,6 +234,26 @@ Public Class StartupTests
         App.setProperty("Marker", "now")
         DirectCast(lSettings.Controls.Find("bSelfRestoreNow", True)(0), Button).PerformClick()
         Assert.Equal("saved", App.getProperty("Marker", ""))
+        ' a folder that holds no backup restores nothing and deletes nothing
+        lSettings.Controls.Find("tbSelfBackupPath", True)(0).Text = Path.Combine(gRoot, "empty")
+        DirectCast(lSettings.Controls.Find("bSelfRestoreNow", True)(0), Button).PerformClick()
+        Assert.Equal("saved", App.getProperty("Marker", ""))
+        Assert.Contains(NotificationManager.getLastMessages().ToArray(), Function(m) CStr(m).Contains("Could not restore the configuration"))
+    End Sub
+
+    <Fact>
+    Public Sub RestoreOfATaskWhoseInfoTabIsOpenTurnsThatTabToRestoring()
+        writeConfig("<version>" & App.getAppVersion & "</version>")
+        Directory.CreateDirectory(App.getConfigPath)
+        IO.File.WriteAllText(App.getConfigFile("InfoProbe"), "<Config><Name>InfoProbe</Name><Description/><ValidationId/>" &
+            "<Source>" & gRoot & "</Source><IncludeSubDirs>N</IncludeSubDirs><Target>" & gRoot & "</Target>" &
+            "<Filter/><StartMode>Manual</StartMode></Config>")
+        start()
+        Dim lTask As New FileChangeMonitorV2(App.getConfigName("InfoProbe"))
+        WorkSpaceManager.getInstance.GetTaskInfo(lTask)
+        WorkSpaceManager.getInstance.OpenRestore(lTask)
+        Dim lInfo As TaskInfo = DirectCast(page("INFO_TASK_InfoProbe").Tag, TaskInfo)
+        Assert.Equal("spnRestore", DirectCast(GetType(TaskInfo).GetField("gActivePanel", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(lInfo), Panel).Name)
     End Sub
 
     <Theory>
