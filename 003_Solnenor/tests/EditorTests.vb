@@ -45,6 +45,11 @@ Public Class EditorTests
     Public Sub TargetBesideTheSourceIsNoSubfolderOfIt()
         Dim lEditor As New TaskConfigurator()
         lEditor.initialize(WorkSpace.initMode.Create)
+        ' off already, so the drive check that each path starts (a fixed disk turns it off) asks nothing
+        Using lBoxes As New DialogAnswerer(DialogResult.Yes)
+            lEditor.cbValidateTarget.Checked = False
+            Assert.Contains("Security warning", lBoxes.WaitFor(1))
+        End Using
         Dim lSource As String = Path.Combine(Path.GetTempPath(), "data")
         lEditor.tbSourcePath.Text = lSource
         lEditor.tbTargetPath.Text = lSource & "2"
