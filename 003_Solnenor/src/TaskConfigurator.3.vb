@@ -157,7 +157,7 @@ Partial Public Class TaskConfigurator
                 lvTypes.Items(0).Checked = True
                 setTaskType(lvTypes.Items(0).Tag.ToString, False)
             End If
-            ' Only now that the type is set again after reset.
+            ' The backlog delay default follows the type, which is known again only here, after reset.
             If gSelectedType = "FTP" Then
                 tbBufferDelay.Text = "300"
             Else
