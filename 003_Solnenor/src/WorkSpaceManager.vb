@@ -202,7 +202,7 @@ Public Class WorkSpaceManager
 
     Public Sub EditTask(ByVal aConfig As TaskConfiguration)
         Dim PAGE_NAME As String = "EDIT_TASK_" & aConfig.Name
-        PAGE_NAME = PAGE_NAME.Replace(" ", "_")
+        PAGE_NAME = Uri.EscapeDataString(PAGE_NAME)
 
         If WorkPages.TabPages.ContainsKey(PAGE_NAME) Then
             'show task configuration
@@ -289,7 +289,7 @@ Public Class WorkSpaceManager
         ' Shares the "INFO_TASK_" key with OpenRestore. If a restore tab for this task is open, it
         ' is selected instead, still in restore mode.
         Dim PAGE_NAME As String = "INFO_TASK_" & aConfig.Name
-        PAGE_NAME = PAGE_NAME.Replace(" ", "_")
+        PAGE_NAME = Uri.EscapeDataString(PAGE_NAME)
 
         If WorkPages.TabPages.ContainsKey(PAGE_NAME) Then
             'show task configuration
@@ -336,7 +336,7 @@ Public Class WorkSpaceManager
         ' Same key as GetTaskInfo. An open info tab for this task is reused and switched to
         ' restore mode.
         Dim PAGE_NAME As String = "INFO_TASK_" & aConfig.Name
-        PAGE_NAME = PAGE_NAME.Replace(" ", "_")
+        PAGE_NAME = Uri.EscapeDataString(PAGE_NAME)
 
         If WorkPages.TabPages.ContainsKey(PAGE_NAME) Then
             'show task configuration
@@ -380,7 +380,7 @@ Public Class WorkSpaceManager
         If aConfig Is Nothing Then Exit Sub
 
         Dim PAGE_NAME As String = "INFO_TASK_" & aConfig.Name
-        PAGE_NAME = PAGE_NAME.Replace(" ", "_")
+        PAGE_NAME = Uri.EscapeDataString(PAGE_NAME)
 
         selectPreviousTab()
 
@@ -399,7 +399,7 @@ Public Class WorkSpaceManager
 
     Public Sub DeleteTask(ByVal aConfig As TaskConfiguration)
         Dim PAGE_NAME As String = "DELETE_TASK_" & aConfig.Name
-        PAGE_NAME = PAGE_NAME.Replace(" ", "_")
+        PAGE_NAME = Uri.EscapeDataString(PAGE_NAME)
 
         If WorkPages.TabPages.ContainsKey(PAGE_NAME) Then
             'show task configuration
@@ -448,7 +448,7 @@ Public Class WorkSpaceManager
         selectPreviousTab()
 
         Dim PAGE_NAME As String = "EDIT_TASK_" & aConfig.Name
-        PAGE_NAME = PAGE_NAME.Replace(" ", "_")
+        PAGE_NAME = Uri.EscapeDataString(PAGE_NAME)
 
         If WorkPages.TabPages.ContainsKey(PAGE_NAME) Then
             Dim aTab As TabPage = WorkPages.TabPages(PAGE_NAME)
