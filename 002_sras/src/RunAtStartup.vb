@@ -1,6 +1,3 @@
-Imports Microsoft.Win32.Registry
-Imports System.Security.AccessControl
-
 Module Util
 	''' <summary>
 	''' Set by the -debug argument in the startup handler; while False, dbgMsg shows nothing.

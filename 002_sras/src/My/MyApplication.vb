@@ -13,7 +13,6 @@ Partial Class MyApplication
 			Dim asAdmin As Boolean = False
 			Dim isForAll As Boolean = False
 			Dim neededAdmin As Boolean = False
-			Dim needAdmin = False
 			Dim doUnset As String = ""
 			Dim doDebug As String = ""
 			Dim doAllUsers As String = ""
@@ -52,7 +51,7 @@ Partial Class MyApplication
 					name = name.Substring(0, 1).ToUpper() & name.Substring(1)
 				End If
 			End If
-			Dim vCheckKey = LocalMachine.OpenSubKey("SOFTWARE\\Microsoft\\Windows\\CurrentVersion\\Run", False)
+			Dim vCheckKey = LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run", False)
 			If vCheckKey.GetValue(name) IsNot Nothing Then
 				isForAll = True
 			End If
@@ -89,12 +88,12 @@ Partial Class MyApplication
 			Else
 
 				If neededAdmin Then
-					Dim lStartupManagerKey As Microsoft.Win32.RegistryKey = LocalMachine.OpenSubKey("SOFTWARE\\Quaritec\\Solnenor\\StartupManager", True)
+					Dim lStartupManagerKey As Microsoft.Win32.RegistryKey = LocalMachine.OpenSubKey("SOFTWARE\Quaritec\Solnenor\StartupManager", True)
 					If lStartupManagerKey Is Nothing Then
-						LocalMachine.CreateSubKey("SOFTWARE\\Quaritec\\Solnenor\\StartupManager").Close()
-						lStartupManagerKey = LocalMachine.OpenSubKey("SOFTWARE\\Quaritec\\Solnenor\\StartupManager", True)
+						LocalMachine.CreateSubKey("SOFTWARE\Quaritec\Solnenor\StartupManager").Close()
+						lStartupManagerKey = LocalMachine.OpenSubKey("SOFTWARE\Quaritec\Solnenor\StartupManager", True)
 					End If
-					Dim lRunKey = LocalMachine.OpenSubKey("SOFTWARE\\Microsoft\\Windows\\CurrentVersion\\Run", Microsoft.Win32.RegistryKeyPermissionCheck.ReadWriteSubTree, RegistryRights.FullControl)
+					Dim lRunKey = LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run", Microsoft.Win32.RegistryKeyPermissionCheck.ReadWriteSubTree, RegistryRights.FullControl)
 					' Any other case removes the machine entry, e.g. when moving to per-user.
 					If setOn And isAllUsers Then
 						dbgMsg("Adding LocalMachine key " & name & ": " & val)
@@ -111,7 +110,7 @@ Partial Class MyApplication
 
 				' Always runs, so an all-users setting also drops the per-user entry and it never
 				' starts twice.
-				Dim rKey = CurrentUser.OpenSubKey("SOFTWARE\\Microsoft\\Windows\\CurrentVersion\\Run", Microsoft.Win32.RegistryKeyPermissionCheck.ReadWriteSubTree, RegistryRights.FullControl)
+				Dim rKey = CurrentUser.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run", Microsoft.Win32.RegistryKeyPermissionCheck.ReadWriteSubTree, RegistryRights.FullControl)
 				If setOn And Not isAllUsers Then
 					dbgMsg("Adding CurrentUser key " & name & ": " & val)
 					rKey.SetValue(name, val)
