@@ -610,8 +610,7 @@ Public Class IOResource
             lTargetRoot = aTargetName.Substring(0, lDotIx)
             lTargetExt = aTargetName.Substring(lDotIx) 'include '.'
         End If
-        Dim lTargetName As String = lTargetRoot + "_" + Date.Now.ToString("yyyyMMddHHmmss") + lTargetExt
-        Return lTargetName
+        Return lTargetRoot + "_" + Date.Now.ToString("yyyyMMddHHmmss") + lTargetExt
     End Function
     Public Function getVersionedTargetName(ByVal aTargetName As String, ByVal versionDate As Date) As String
         Dim lDotIx As Integer = aTargetName.LastIndexOf(".")
@@ -621,8 +620,7 @@ Public Class IOResource
             lTargetRoot = aTargetName.Substring(0, lDotIx)
             lTargetExt = aTargetName.Substring(lDotIx) 'include '.'
         End If
-        Dim lTargetName As String = lTargetRoot + "_" + versionDate.ToString("yyyyMMddHHmmss") + lTargetExt
-        Return lTargetName
+        Return lTargetRoot + "_" + versionDate.ToString("yyyyMMddHHmmss") + lTargetExt
     End Function
 
     Protected Sub setUploadProgress(ByVal pPercentage As Integer)
