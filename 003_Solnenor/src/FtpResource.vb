@@ -82,7 +82,6 @@ Public Class FtpResource
         Dim vFileInfo As IO.FileInfo = My.Computer.FileSystem.GetFileInfo(pFullPath)
         If Not vFileInfo.Exists Then Return Enums.BackupResult.notfound
 
-        Dim vResult As Enums.BackupResult = Enums.BackupResult.notprocessed
         Dim vTargetDir As String = Me.basePath
         Dim vTargetFileName As String = Me.targetFileName(pFullPath)
 
@@ -104,8 +103,7 @@ Public Class FtpResource
         End While
         If (Me.gDoVersioning) Then Me.removeOldVersions(vTargetFileName)
 
-        vResult = Enums.BackupResult.processed
-        Return vResult
+        Return Enums.BackupResult.processed
     End Function
 
     Protected Overrides Function download(pFullPath As String) As Enums.BackupResult
@@ -113,7 +111,6 @@ Public Class FtpResource
     End Function
 
     Protected Overrides Function remove(ByVal pFullPath As String) As Enums.BackupResult
-        Dim vResult As Enums.BackupResult = Enums.BackupResult.notprocessed
         ' get structure of directories
         Dim vDir As String = IO.Path.GetDirectoryName(pFullPath)
         Dim vRoot As String = IO.Path.GetPathRoot(vDir)
@@ -129,8 +126,7 @@ Public Class FtpResource
         End If
         Dim vSourceFileInfo As IO.FileInfo = My.Computer.FileSystem.GetFileInfo(pFullPath)
         Dim vTargetPath As String = vPath & CType(gPathSep, String) & vSourceFileInfo.Name
-        vResult = Me.removeAllVersions(vTargetPath)
-        Return vResult
+        Return Me.removeAllVersions(vTargetPath)
     End Function
 
     Public Overrides Function makeDir(ByVal pFullPath As String) As Boolean
