@@ -54,8 +54,7 @@ Public Class Encryption
             StrmEncoder.Close()
 
             Dim dummy As Byte() = MemStreamOut.ToArray
-            Dim encryptedString As String = ByteArrayToHexString(MemStreamOut.ToArray)
-            Return encryptedString
+            Return ByteArrayToHexString(MemStreamOut.ToArray)
         Catch e As Exception
             MsgBox(e.Message)
         End Try
@@ -106,8 +105,7 @@ Public Class Encryption
             Dim dummy As Byte() = MemStreamOut.ToArray
             StrmDEScoder.Close()
 
-            Dim DEScryptedString As String = ByteArrayToString(MemStreamOut.ToArray)
-            Return DEScryptedString
+            Return ByteArrayToString(MemStreamOut.ToArray)
         Catch e As Exception
             MsgBox(e.Message + "Please ensure that you are using the correct password")
         End Try
