@@ -142,9 +142,7 @@ Module Update
         If aVersionPart.Length > aFormat.Length Then
             Throw New Exception("Version part is too long!" & aVersionPart)
         End If
-        Dim lFormatedVersionPart As String
-        lFormatedVersionPart = aFormat.Substring(aVersionPart.Length) & aVersionPart
-        Return lFormatedVersionPart
+        Return aFormat.Substring(aVersionPart.Length) & aVersionPart
     End Function
 
 End Module
