@@ -42,7 +42,6 @@ Friend Module Upload
     End Function
 
     Private Function AutoUploadInt(ByVal RemoteUri As String, ByVal sfile As String, ByVal data As String, ByVal useDefaultProxy As Boolean) As UploadStatus
-        Dim status As UploadStatus = UploadStatus.Unknown
         Dim resp As WebResponse
         Dim request As WebRequest
 
@@ -70,9 +69,7 @@ Friend Module Upload
         reader.Close()
         resp.Close()
 
-        status = UploadStatus.Success
-
-        Return status
+        Return UploadStatus.Success
     End Function
 
     Private Sub postThis(ByVal request As System.Net.WebRequest, ByVal data As String)
