@@ -749,7 +749,6 @@ Public Class IOResource
         Dim tName As String = lTargetRoot + "_*" + lTargetExt
         lOldVersions = Directory.GetFiles(lTargetDir, tName, SearchOption.TopDirectoryOnly)
         Array.Sort(lOldVersions)
-        Dim lNrOfFilesToRename As Int64 = lOldVersions.Length
         For Each lVersionName As String In lOldVersions
             Dim lVerDotIx As Integer = lVersionName.LastIndexOf(".")
             ' The suffix runs from the last underscore up to the extension dot. If the last dot
@@ -771,7 +770,6 @@ Public Class IOResource
                     NotificationManager.NotifyError(gName, "Could not rename version of file: " + lVersionName, False)
                 End Try
             End Try
-            lNrOfFilesToRename -= 1L
             lResult = Enums.BackupResult.processed
         Next
         ' Trims the copies under the new name down to nrOfVersions. Nothing is trimmed when
