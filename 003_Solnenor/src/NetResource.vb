@@ -258,7 +258,6 @@ Public Class NetResource
         ' Check if rename operation brings the file in another relative folder
         '----------------------------------------------------------------------------------------------------
         Dim lNewSourceInfo As FileInfo = My.Computer.FileSystem.GetFileInfo(pNewPath)
-        Dim lNewSourceDirInfo As DirectoryInfo = lNewSourceInfo.Directory
 
         ' A directory rename skips the versioned name, and the old path is moved straight to the
         ' new one.
@@ -400,7 +399,6 @@ Public Class NetResource
         Dim lOldBasePath As String = Me(pFullPath)
 
         Dim lOldRemoteFullPath As String = Me.targetFileName(pFullPath)
-        Dim lFileInfo As FileInfo = My.Computer.FileSystem.GetFileInfo(pFullPath)
 
         '----------------------------------------------------------------------------------------------------
         ' Directory must exist
