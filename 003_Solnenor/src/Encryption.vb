@@ -53,7 +53,6 @@ Public Class Encryption
             ' Fill the final block and finish the encryption
             StrmEncoder.Close()
 
-            Dim dummy As Byte() = MemStreamOut.ToArray
             Return ByteArrayToHexString(MemStreamOut.ToArray)
         Catch e As Exception
             MsgBox(e.Message)
@@ -102,7 +101,6 @@ Public Class Encryption
                 totBytesRead = Convert.ToInt32(totBytesRead + ((bytesRead / DESprovider.BlockSize) * DESprovider.BlockSize))
                 Console.WriteLine("Processed {0} bytes, {1} bytes total", bytesRead, totBytesRead)
             End While
-            Dim dummy As Byte() = MemStreamOut.ToArray
             StrmDEScoder.Close()
 
             Return ByteArrayToString(MemStreamOut.ToArray)
