@@ -12,7 +12,6 @@ Friend Module Upload
 
 
     Public Function upload(ByVal RemotePath As String, ByVal Data As String, Optional ByVal Silent As Boolean = True) As UploadStatus
-        Dim version As String = System.Windows.Forms.Application.ProductVersion
         Dim sfile As String = "upload.asp"
 
         Dim name As String = Assembly.GetEntryAssembly().GetName().Name
@@ -63,9 +62,8 @@ Friend Module Upload
         resp = request.GetResponse()
 
         Dim reader As StreamReader
-        Dim response As String = ""
         reader = New StreamReader(resp.GetResponseStream())
-        response = reader.ReadToEnd()
+        reader.ReadToEnd()
         reader.Close()
         resp.Close()
 
