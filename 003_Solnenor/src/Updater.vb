@@ -105,7 +105,7 @@ Friend Class Updater
 
                     If response2.status = 1 Then
 
-                        Dim proc As System.Diagnostics.Process = Process.Start(savePath, App.getAppName)
+                        Process.Start(savePath, App.getAppName)
                         Status = UpdateStatus.OutOfDate
 
                     Else
