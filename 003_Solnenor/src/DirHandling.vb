@@ -1,4 +1,3 @@
-Imports System.IO
 Public Class DirHandling
 End Class
 Public Class DirData
