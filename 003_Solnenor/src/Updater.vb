@@ -19,7 +19,7 @@ Friend Class Updater
         Const DEL As String = "&**#@!"
         Dim myversion As String = Application.ProductVersion
         Dim OSVersion As String = Environment.OSVersion.Version.Major.ToString + "." + Environment.OSVersion.Version.Minor.ToString
-        Dim RemoteUri As String = "update.php?old=" + myversion + "&sid=" + App.getAppSerial() + "&app=" + App.getAppName() + "&os=" + OSVersion
+        Dim sfile As String = "update.php?old=" + myversion + "&sid=" + App.getAppSerial() + "&app=" + App.getAppName() + "&os=" + OSVersion
         Dim entryAppName As String = System.Reflection.Assembly.GetEntryAssembly().GetName().Name
         Dim dir As String = RemotePath + entryAppName + "/"
 
@@ -31,14 +31,14 @@ Friend Class Updater
         Try
 
             ' first try without a proxy
-            Status = AutoUploadInt(RemotePath, dir, RemoteUri, False)
+            Status = AutoUploadInt(RemotePath, dir, sfile, False)
 
         Catch First As Exception
 
             Try
 
                 ' next try with a proxy
-                Status = AutoUploadInt(RemotePath, dir, RemoteUri, True)
+                Status = AutoUploadInt(RemotePath, dir, sfile, True)
 
             Catch Second As Exception
 
