@@ -539,8 +539,8 @@ Public Class App
         Dim allusersRegkeyRun As RegistryKey
 
         ' The key is opened read-only
-        aoRegister = Registry.CurrentUser.OpenSubKey("SOFTWARE\\Microsoft\\Windows\\CurrentVersion\\Run", False)
-        allusersRegkeyRun = Registry.LocalMachine.OpenSubKey("SOFTWARE\\Microsoft\\Windows\\CurrentVersion\\Run", False)
+        aoRegister = Registry.CurrentUser.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run", False)
+        allusersRegkeyRun = Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run", False)
 
         'Determine whether to run this code
         Try
@@ -559,7 +559,7 @@ Public Class App
     Public Shared Function runAtStartupAllUsers() As Boolean
         Dim allusersRegkeyRun As RegistryKey
         ' The key is opened read-only
-        allusersRegkeyRun = Registry.LocalMachine.OpenSubKey("SOFTWARE\\Microsoft\\Windows\\CurrentVersion\\Run", False)
+        allusersRegkeyRun = Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run", False)
         Try
             If (allusersRegkeyRun.GetValue(App.getAppName) Is Nothing) Then
                 Return False

@@ -27,7 +27,7 @@ Public Class StartupManag
         Dim registrykeyCurrentUser, registrykeyLocalMachine As Microsoft.Win32.RegistryKey
 
         'open read-only
-        registrykey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SOFTWARE\\Quaritec\\Solnenor\\StartupManager", False)
+        registrykey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SOFTWARE\Quaritec\Solnenor\StartupManager", False)
         If Not registrykey Is Nothing Then
             startupManager = CStr(registrykey.GetValue("Manager"))
             If startupManager Is Nothing Then
@@ -36,7 +36,7 @@ Public Class StartupManag
             registrykey.Close()
         End If
         'check for local machine startup
-        registrykeyLocalMachine = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SOFTWARE\\Microsoft\\Windows\\CurrentVersion\\Run", False)
+        registrykeyLocalMachine = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run", False)
         If Not registrykeyLocalMachine Is Nothing Then
             Dim o As Object = registrykeyLocalMachine.GetValue("Solnenor")
             If Not o Is Nothing Then
@@ -46,7 +46,7 @@ Public Class StartupManag
             registrykeyLocalMachine.Close()
         End If
         'open read-write
-        registrykeyCurrentUser = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("SOFTWARE\\Microsoft\\Windows\\CurrentVersion\\Run", True)
+        registrykeyCurrentUser = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run", True)
         If Not registrykeyCurrentUser Is Nothing Then
             Dim o As Object = registrykeyCurrentUser.GetValue("Solnenor")
             If Not o Is Nothing Then
