@@ -535,23 +535,23 @@ Public Class App
 
     Public Shared Function runAtStartup() As Boolean
         'Determine whether to run this code
-        Dim aoRegister As RegistryKey
+        Dim currentUserRegkeyRun As RegistryKey
         Dim allusersRegkeyRun As RegistryKey
 
         ' The key is opened read-only
-        aoRegister = Registry.CurrentUser.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run", False)
+        currentUserRegkeyRun = Registry.CurrentUser.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run", False)
         allusersRegkeyRun = Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run", False)
 
         'Determine whether to run this code
         Try
-            If (aoRegister.GetValue(App.getAppName) Is Nothing) And (allusersRegkeyRun.GetValue(App.getAppName) Is Nothing) Then
+            If (currentUserRegkeyRun.GetValue(App.getAppName) Is Nothing) And (allusersRegkeyRun.GetValue(App.getAppName) Is Nothing) Then
                 Return False
             Else
                 Return True
             End If
         Finally
             ' Closed, so that the next call reads what RunAtStartup.exe wrote meanwhile.
-            aoRegister.Close()
+            currentUserRegkeyRun.Close()
             allusersRegkeyRun.Close()
         End Try
     End Function
@@ -896,11 +896,11 @@ Public Class App
 
     Public Shared Function getWebClient(ByVal useDefaultProxy As Boolean) As System.Net.WebClient
         Try
-            Dim pUseBrowserProxy As Boolean = getBoolProperty("UseDefaultProxy", True)
-            Dim pUseDefaultProxy As Boolean = getBoolProperty("UseBrowserProxy", False)
+            Dim pUseDefaultProxy As Boolean = getBoolProperty("UseDefaultProxy", True)
+            Dim pUseBrowserProxy As Boolean = getBoolProperty("UseBrowserProxy", False)
             Dim pUserProxy As Boolean = getBoolProperty("UseUserSetProxy", False)
 
-            If pUseBrowserProxy Or useDefaultProxy Then
+            If pUseDefaultProxy Or useDefaultProxy Then
 
                 Dim pWebClient As New Net.WebClient
                 Try
@@ -914,7 +914,7 @@ Public Class App
                 End Try
                 Return pWebClient
 
-            ElseIf pUseDefaultProxy Then
+            ElseIf pUseBrowserProxy Then
 
                 Dim pWebClient As New Net.WebClient
                 pWebClient.Proxy.Credentials = System.Net.CredentialCache.DefaultNetworkCredentials
