@@ -118,19 +118,19 @@ Public Class SelfBackup
         deleteFiles(aTargetPath)
         copyFiles(aSourcePath, aTargetPath)
 
-        Dim targetPath2 As String = IO.Path.Combine(aTargetPath, "config")
-        If Not Directory.Exists(targetPath2) Then
-            Directory.CreateDirectory(targetPath2)
+        Dim targetConfigPath As String = IO.Path.Combine(aTargetPath, "config")
+        If Not Directory.Exists(targetConfigPath) Then
+            Directory.CreateDirectory(targetConfigPath)
         End If
-        If Directory.Exists(IO.Path.Combine(aSourcePath, "config")) Then deleteFiles(targetPath2)
-        copyFiles(IO.Path.Combine(aSourcePath, "config"), targetPath2)
+        If Directory.Exists(IO.Path.Combine(aSourcePath, "config")) Then deleteFiles(targetConfigPath)
+        copyFiles(IO.Path.Combine(aSourcePath, "config"), targetConfigPath)
 
-        Dim targetPath3 As String = IO.Path.Combine(aTargetPath, "groups")
-        If Not Directory.Exists(targetPath3) Then
-            Directory.CreateDirectory(targetPath3)
+        Dim targetGroupsPath As String = IO.Path.Combine(aTargetPath, "groups")
+        If Not Directory.Exists(targetGroupsPath) Then
+            Directory.CreateDirectory(targetGroupsPath)
         End If
-        If Directory.Exists(IO.Path.Combine(aSourcePath, "groups")) Then deleteFiles(targetPath3)
-        copyFiles(IO.Path.Combine(aSourcePath, "groups"), targetPath3)
+        If Directory.Exists(IO.Path.Combine(aSourcePath, "groups")) Then deleteFiles(targetGroupsPath)
+        copyFiles(IO.Path.Combine(aSourcePath, "groups"), targetGroupsPath)
     End Sub
     Private Shared Sub copyFiles(ByVal sourceFolder As String, ByVal targetFolder As String)
         ' Only plain files at this level are copied, and subdirectories are skipped.
@@ -141,9 +141,9 @@ Public Class SelfBackup
             End If
         Next
     End Sub
-    Private Shared Sub deleteFiles(ByVal sourceFolder As String)
+    Private Shared Sub deleteFiles(ByVal folder As String)
         ' Only files are deleted, and subdirectories and their contents are left in place.
-        For Each file As String In Directory.GetFileSystemEntries(sourceFolder)
+        For Each file As String In Directory.GetFileSystemEntries(folder)
             If Not System.IO.Directory.Exists(file) Then
                 IO.File.Delete(file)
             End If
