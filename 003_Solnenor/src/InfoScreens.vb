@@ -154,7 +154,7 @@ Public Class InfoScreens
         End If
     End Sub
 
-    Private Sub tvSettings_AfterSelect(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles tvInfo.AfterSelect
+    Private Sub tvInfo_AfterSelect(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles tvInfo.AfterSelect
         If tvInfo.SelectedNode Is Nothing Then Return
         Dim vSectionName As String = tvInfo.SelectedNode.Name
         ' Root nodes and spacer nodes have no panel named "sp" plus their key, so selecting them
