@@ -407,14 +407,14 @@ Partial Public Class MainSettings : Inherits WorkSpace
             End If
 
             Dim trimChars() As Char = {ControlChars.Cr, ControlChars.Cr, ControlChars.Lf}
-            Dim a As String
+            Dim pageText As String
             Using reader As New StreamReader(client.OpenRead("http://www.vendor.example"))
-                a = reader.ReadToEnd.Trim(trimChars)
+                pageText = reader.ReadToEnd.Trim(trimChars)
             End Using
 
             ' Success means the trimmed page is longer than 100 characters. For example, a
             ' 40-character reply counts as a failure even without an exception.
-            If (a.Length > 100) Then
+            If (pageText.Length > 100) Then
                 NotificationManager.NotifyInfo("Updater", "Connection is successful!", False)
                 MsgBox("Connection is successful!" + vbCrLf + vbCrLf + _
                 "You need to save these changes before they become affective!", MsgBoxStyle.Information, "Connection test")
