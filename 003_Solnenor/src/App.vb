@@ -458,7 +458,7 @@ Public Class App
 
     Public Shared Function makeRandomString(ByVal iLength As Integer) As String
         Dim iCount, iFirstCode, iSecondCode, iThirdCode, iforthCode, iRandomCode As Integer
-        Dim sChar, sResult As String
+        Dim sResult As String
         Dim pRandomNumbers As New System.Random(DateTime.Now.Millisecond)
         iFirstCode = 48 ' in acii first number is 48  
         iSecondCode = 57 ' then next 9 number  

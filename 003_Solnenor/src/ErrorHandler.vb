@@ -67,7 +67,7 @@ Public Class ErrorHandler
 
 	Public Sub WriteToErrorLog(ByVal msg As String, ByVal ex As System.Exception, ByVal title As String, Optional ByVal reportOnline As Boolean = True)
 		Try
-			Dim s As String = _WriteToErrorLog(msg, ex, title)
+			_WriteToErrorLog(msg, ex, title)
 		Catch sf As Exception
 		End Try
 	End Sub

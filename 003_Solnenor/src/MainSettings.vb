@@ -211,7 +211,7 @@ Partial Public Class MainSettings : Inherits WorkSpace
     Private Sub btUpload_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btUpload.Click
         Try
             Dim client = New WebClient()
-            Dim fileData As Byte() = client.UploadFile("http://www.vendor.example/products/solnenor", Me.tbLogFile.Text)
+            client.UploadFile("http://www.vendor.example/products/solnenor", Me.tbLogFile.Text)
 
 
         Catch ex As Exception

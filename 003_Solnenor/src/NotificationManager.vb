@@ -169,8 +169,6 @@ Public Class NotificationManager
     Public Shared Sub NotifyFailure_No_IO(ByVal pOrigin As String, ByVal pMessage As String, Optional ByVal pEvenOnShutdown As Boolean = False)
         If (Not pEvenOnShutdown) AndAlso shuttingDown Then Exit Sub
         Try
-            Dim ex As New Exception
-
             Dim aReq As New NotificationRequest(NotificationRequest.NotifyType.Fault)
             aReq.origin = pOrigin
             aReq.message = pMessage
