@@ -1,6 +1,3 @@
-Imports System
-
-
 ''' <summary>
 ''' Holds each notification choice in shared fields. Every setter writes its choice to storage at
 ''' once, and initialize loads all of them with True as the default.

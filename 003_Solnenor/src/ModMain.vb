@@ -1,5 +1,4 @@
 Imports System.Windows.Forms
-Imports System.Drawing.Drawing2D
 
 Public Module modMain
     Public Sub Main()

@@ -1,5 +1,4 @@
 Imports System.IO
-Imports System.Threading
 ''' <summary>
 ''' Mirrors the top-level files of the app data folder and of its "config" and "groups" subfolders
 ''' into "&lt;chosen folder&gt;\&lt;app name&gt; settings", and copies them back on restore.
