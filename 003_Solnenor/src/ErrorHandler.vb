@@ -117,8 +117,7 @@ Public Class ErrorHandler
 				gLastLogDate = System.DateTime.Now.ToString
 				w.Write(gLastLogDate & vbNewLine)
 			End If
-			Dim LogStr As String = msg
-			w.Write(LogStr & vbNewLine)
+			w.Write(msg & vbNewLine)
 			w.Flush()
 			w.Close()
 			fs.Close()
