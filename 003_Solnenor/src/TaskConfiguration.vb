@@ -2,7 +2,6 @@ Option Strict Off
 Option Explicit On
 Imports System.Xml
 Imports System.IO
-Imports MyFTP
 Imports System.Math
 Imports Solnenor.App
 

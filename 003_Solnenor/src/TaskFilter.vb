@@ -1,6 +1,4 @@
 Option Strict On
-Imports System.Windows.Forms
-Imports System.IO
 
 ''' <summary>
 ''' Holds the per-folder filters of one task. Set basePath, fill it with load or addFilter, call
