@@ -322,7 +322,6 @@ Public Class FilterConfigurator
             llDelExcludeMask.Visible = True
         End If
 
-        Dim lDirData As DirData = lDirTreeNode.dirData
         Dim lIncludeMask As String
         Dim lExcludeMask As String
         Dim lMaskItem As ListViewItem

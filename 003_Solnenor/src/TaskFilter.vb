@@ -51,7 +51,6 @@ Public Class TaskFilter
             ' loading.
             gXmlFilter.XmlResolver = Nothing
 
-            Dim lFilterFile As String = App.getConfigPath() & App.getPathSeperator() & App.getFilterName(gName)
             gXmlFilter.Load(App.getConfigPath() & App.getPathSeperator() & App.getFilterName(gName))
 
             'look for the filter path 'filters/directory
