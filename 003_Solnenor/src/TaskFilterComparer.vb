@@ -28,12 +28,12 @@ Public Class TaskFilterComparer : Implements IComparer
         y2 = y2.Replace("\", Chr(12))
         ' Now do the compare
 
-        If (x2.ToString().TrimEnd("\"c) > y2.ToString().TrimEnd("\"c)) Then
+        If (x2.TrimEnd("\"c) > y2.TrimEnd("\"c)) Then
             Compare = 1 * gReverseFactor
             Exit Function
         End If
         ' Returns 0 only for equal strings. Otherwise the result is 1 or -1 times the factor.
-        If (x2.ToString() = y2.ToString()) Then
+        If (x2 = y2) Then
             Compare = 0
             Exit Function
         End If
