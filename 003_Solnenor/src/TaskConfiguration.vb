@@ -81,8 +81,7 @@ Public Class TaskConfiguration
     ''' that folder or one of its ancestors. loadFilters then adds a filter for the app data path.
     ''' </summary>
     Public Function protectSysPaths() As Boolean
-        Dim lName As String = SourcePath
-        If (isParent(lName, App.getAppDataPath())) Then
+        If (isParent(SourcePath, App.getAppDataPath())) Then
             Return True
         End If
         Return False
@@ -452,10 +451,8 @@ Public Class TaskConfiguration
     ''' </summary>
     Public ReadOnly Property TargetType() As App.DriveTypes
         Get
-            Dim aPath As String = ""
             Try
-                aPath = System.IO.Path.GetPathRoot(TargetPath)
-                TargetType = App.DriveType(aPath)
+                TargetType = App.DriveType(System.IO.Path.GetPathRoot(TargetPath))
             Catch e As Exception
                 TargetType = App.DriveTypes.Unknown
             End Try
