@@ -23,7 +23,7 @@ Public Class TaskConfiguration
     Private gProcessCreateEvents As Boolean = True
     Private gProcessChangeEvents As Boolean = True
     Private gProcessDeleteEvents As Boolean = False
-    Public Const defaultEventFilter As Integer = 11
+    Public Const defaultEventFilter As Integer = NotifyFilters.FileName Or NotifyFilters.DirectoryName Or NotifyFilters.Size
     Private gEventFilter As Integer = 0
     Private gRemoteServer As String = ""
     Private gTargetPath As String = ""
