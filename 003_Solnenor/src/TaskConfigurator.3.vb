@@ -1,6 +1,4 @@
 Imports System.IO
-Imports System.ComponentModel
-Imports System.Runtime.InteropServices
 
 Partial Public Class TaskConfigurator
     Inherits WorkSpace

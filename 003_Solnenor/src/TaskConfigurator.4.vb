@@ -1,5 +1,4 @@
 Imports System.IO
-Imports System.ComponentModel
 
 Partial Public Class TaskConfigurator
     Inherits WorkSpace

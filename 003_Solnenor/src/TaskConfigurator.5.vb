@@ -1,5 +1,3 @@
-Imports System.ComponentModel
-Imports System.IO
 Imports Solnenor.App
 
 Partial Public Class TaskConfigurator

@@ -1,4 +1,3 @@
-Imports Solnenor.FileChangeMonitorV2
 Public Class TaskManager
     Inherits WorkSpace
 

@@ -1,6 +1,3 @@
-Imports BlueActivity.Controls
-
-
 ''' <summary>
 ''' Header strip with a message label and a reload button; clicking the button raises doReload. The
 ''' button stays hidden until showReload.
