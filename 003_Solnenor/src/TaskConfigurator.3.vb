@@ -59,11 +59,11 @@ Partial Public Class TaskConfigurator
     ''' directory name and file size.
     ''' </summary>
     Private Sub initEventFilter(ByVal aFlags As Integer)
-        cbfFileName.Checked = (aFlags And 1) = 1
-        cbfDirName.Checked = (aFlags And 2) = 2
-        cbfLastWrite.Checked = (aFlags And 16) = 16
-        cbfFileSize.Checked = (aFlags And 8) = 8
-        cbfAttributes.Checked = (aFlags And 4) = 4
+        cbfFileName.Checked = (aFlags And NotifyFilters.FileName) = NotifyFilters.FileName
+        cbfDirName.Checked = (aFlags And NotifyFilters.DirectoryName) = NotifyFilters.DirectoryName
+        cbfLastWrite.Checked = (aFlags And NotifyFilters.LastWrite) = NotifyFilters.LastWrite
+        cbfFileSize.Checked = (aFlags And NotifyFilters.Size) = NotifyFilters.Size
+        cbfAttributes.Checked = (aFlags And NotifyFilters.Attributes) = NotifyFilters.Attributes
     End Sub
     ''' <summary>
     ''' This is the inverse of initEventFilter. A new flag has to be added in both places with the
@@ -72,19 +72,19 @@ Partial Public Class TaskConfigurator
     Private Function getEventFilter() As Integer
         getEventFilter = 0
         If cbfFileName.Checked Then
-            getEventFilter = getEventFilter + 1
+            getEventFilter = getEventFilter + NotifyFilters.FileName
         End If
         If cbfDirName.Checked Then
-            getEventFilter = getEventFilter + 2
+            getEventFilter = getEventFilter + NotifyFilters.DirectoryName
         End If
         If cbfLastWrite.Checked Then
-            getEventFilter = getEventFilter + 16
+            getEventFilter = getEventFilter + NotifyFilters.LastWrite
         End If
         If cbfFileSize.Checked Then
-            getEventFilter = getEventFilter + 8
+            getEventFilter = getEventFilter + NotifyFilters.Size
         End If
         If cbfAttributes.Checked Then
-            getEventFilter = getEventFilter + 4
+            getEventFilter = getEventFilter + NotifyFilters.Attributes
         End If
     End Function
 
@@ -162,8 +162,8 @@ Partial Public Class TaskConfigurator
                 tbBufferDelay.Text = "30"
             End If
             FilterConfigurator1.cbIncludeSubdirectories.Checked = True
-            ' 11 is the default filter: file name, directory name and file size.
-            initEventFilter(11)
+            ' The default filter: file name, directory name and file size.
+            initEventFilter(TaskConfiguration.defaultEventFilter)
         ElseIf mode = initMode.Edit Then
             aSubMitText = "&Save"
             If WorkSpaceManager.getInstance.gTaskManager.selectedTask Is Nothing Then
