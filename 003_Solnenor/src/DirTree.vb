@@ -682,7 +682,6 @@ Public Class DirTree
     End Sub
 
     Private Sub saveDirNode(ByVal aFilterDoc As XmlDocument, ByVal aRoot As XmlElement, ByVal aNode As DirTreeNode, ByVal aBasePath As String)
-        Dim saved As Boolean = False
         Dim directoryElement As XmlElement = aFilterDoc.CreateElement("directory")
         Dim nameElement As XmlElement = aFilterDoc.CreateElement("name")
 

@@ -128,14 +128,12 @@ Partial Public Class TaskConfigurator
         ' reset clears the fields after the mode is set. The Create branch then fills in its own
         ' defaults.
         reset()
-        Dim aSubMitText As String = ""
-        
+
         Application.DoEvents()
         If mode = initMode.Create Then
             FilterConfigurator1.initialize(True)
             setTaskView(App.skillMode)
             gConfig = Nothing                   'When adding a task, there is no config yet
-            aSubMitText = "Next"
             cbValidateTarget.Checked = True
             cbPreserveDirStruct.Checked = False
             cbOnlyCopyIfNewer.Checked = False
@@ -165,7 +163,6 @@ Partial Public Class TaskConfigurator
             ' The default filter: file name, directory name and file size.
             initEventFilter(TaskConfiguration.defaultEventFilter)
         ElseIf mode = initMode.Edit Then
-            aSubMitText = "&Save"
             If WorkSpaceManager.getInstance.gTaskManager.selectedTask Is Nothing Then
                 MsgBox("First select a task to edit.", MsgBoxStyle.Exclamation, App.getDisplayName)
                 gInitializing = False

@@ -478,8 +478,6 @@ Partial Public Class TaskConfigurator
     ''' list item has a Tag equal to the resulting type.
     ''' </summary>
     Private Function setTaskType(ByVal aType As String, ByVal aWarnOnChange As Boolean) As Boolean
-        Dim gOldType As String = aType
-
         If aWarnOnChange Then
             If Not setView(aType, gSelectedType) Then
                 'Did not work, keep the old type selected

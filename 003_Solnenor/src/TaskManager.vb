@@ -125,7 +125,7 @@ Public Class TaskManager
                 Dim lFcm As FileChangeMonitorV2 = CType(lListViewItem.Tag, FileChangeMonitorV2)
                 If Not lFcm Is Nothing Then
                     If lFcm.config.Name = pConfig.Name Then
-                        Dim lNewFcm As FileChangeMonitorV2 = Me.loadTask(App.getConfigFile(pConfig.Name), False)
+                        Me.loadTask(App.getConfigFile(pConfig.Name), False)
                         Me.lvTasks.Items.Remove(lFcm.visualizer)
                         lFcm.shutdown(TaskConfiguration.ActionModes.Requested, False)
                         dropTask(lFcm)
