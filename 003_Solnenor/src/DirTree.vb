@@ -246,13 +246,10 @@ Public Class DirTree
 
     Private Function GetDirTreeNodeHitAtCheckBoxByScreenPosition(ByVal iXScreenPos As Int32, ByVal iYScreenPos As Int32) As DirTreeNode
         Dim objPoint As Point = New Point(iXScreenPos, iYScreenPos)
-        Dim objDirTreeNode As DirTreeNode
 
         objPoint = Me.PointToClient(objPoint)
 
-        objDirTreeNode = GetDirTreeNodeHitAtCheckBoxByClientPosition(objPoint.X, objPoint.Y)
-
-        Return objDirTreeNode
+        Return GetDirTreeNodeHitAtCheckBoxByClientPosition(objPoint.X, objPoint.Y)
     End Function
 
     Private Function GetDirTreeNodeHitAtCheckBoxByClientPosition(ByVal iXClientPos As Int32, ByVal iYClientPos As Int32) As DirTreeNode

@@ -757,8 +757,7 @@ Public Class TaskManager
         If lMaxNameLength >= Me.gCurrentFcm.getName.Length Then
             App.appIcon.Text = Me.gCurrentFcm.getName & lDetails
         Else
-            Dim lToolTip As String = Me.gCurrentFcm.getName.Substring(0, lMaxNameLength - 5) & "..." & lDetails
-            App.appIcon.Text = lToolTip
+            App.appIcon.Text = Me.gCurrentFcm.getName.Substring(0, lMaxNameLength - 5) & "..." & lDetails
         End If
 
     End Sub
