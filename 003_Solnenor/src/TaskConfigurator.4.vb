@@ -10,8 +10,8 @@ Partial Public Class TaskConfigurator
     ''' nodes are emptied first, so every call rebuilds the full list from the current field values.
     ''' </summary>
     Public Function verifyTask(ByVal aValidateMode As ValidateMode) As Boolean
-        Dim r As Boolean = False
-        Dim w As Boolean = False
+        Dim hasErrors As Boolean = False
+        Dim hasWarnings As Boolean = False
 
         'reset error/warning node
         gErrorNode.Nodes.Clear()
@@ -25,16 +25,16 @@ Partial Public Class TaskConfigurator
                 If dtn.hasMasks Then addValidationWarning(dtn, ptnFilters, "Filter path does not exist: " & dtn.getPath())
             Next
             ' An unreachable filter directory is a warning, not an error.
-            w = True
+            hasWarnings = True
         End If
 
         'check if we are initializing
-        If gInitializing Then Return Not (r)
+        If gInitializing Then Return Not (hasErrors)
 
         'check task type selection
         If gSelectedType = "" Then
             addValidationError(lvTypes, ptnTaskType, "Please specify the type for this task.")
-            r = True
+            hasErrors = True
 
         'check name
         ElseIf mode = initMode.Create Then
@@ -42,13 +42,13 @@ Partial Public Class TaskConfigurator
             If tbTaskName.Text = "" And aValidateMode >= TaskConfigurator.ValidateMode.navigate Then
                 'name can not be empty
                 addValidationError(tbTaskName, ptnTaskName, "Please specify the name for this task.")
-                r = True
+                hasErrors = True
             End If
 
             If IO.File.Exists(App.getConfigFile(tbTaskName.Text)) Then
                 'This file already exists 
                 addValidationError(tbTaskName, ptnTaskName, "A task with this name already exists!")
-                r = True
+                hasErrors = True
             End If
 
         ElseIf mode = initMode.Edit Then
@@ -56,14 +56,14 @@ Partial Public Class TaskConfigurator
             If tbTaskName.Text = "" And aValidateMode >= TaskConfigurator.ValidateMode.navigate Then
                 'name can not be empty
                 addValidationError(tbTaskName, ptnTaskName, "A task must have a name!")
-                r = True
+                hasErrors = True
             End If
 
             'ohh, the name has changed, but is the new name not already used
             If tbTaskName.Text <> gConfig.Name And aValidateMode >= TaskConfigurator.ValidateMode.type And IO.File.Exists(App.getConfigFile(tbTaskName.Text)) Then
                 'This file already exists 
                 addValidationError(tbTaskName, ptnTaskName, "A task with this name already exists!")
-                r = True
+                hasErrors = True
             End If
         Else
             ' Only Create and Edit are handled; any other mode stops validation with an exception.
@@ -74,33 +74,33 @@ Partial Public Class TaskConfigurator
         If tbSourcePath.Text = "" And aValidateMode >= TaskConfigurator.ValidateMode.save Then
             'source must be filled in
             addValidationError(tbSourcePath, ptnSourceTarget, "You must specify a source path!")
-            r = True
+            hasErrors = True
         End If
 
         If Not isValidPath(tbSourcePath.Text) Then
             'source must be a correct path
             addValidationError(tbSourcePath, ptnSourceTarget, "The source path is not valid!") 'I18N
-            r = True
+            hasErrors = True
         End If
 
         'check target
         If tbTargetPath.Text = "" And aValidateMode >= TaskConfigurator.ValidateMode.save Then
             'target must be filled in
             addValidationError(tbTargetPath, ptnSourceTarget, "You must specify a target path!")
-            r = True
+            hasErrors = True
         End If
 
         If Not isValidPath(tbTargetPath.Text) Then
             'target must be a correct path
             addValidationError(tbTargetPath, ptnSourceTarget, "The target path is not valid!") 'I18N
-            r = True
+            hasErrors = True
         End If
 
         'check if target = source
         If tbSourcePath.Text <> "" And tbTargetPath.Text = tbSourcePath.Text Then
             'target must not be equal to source
             addValidationError(tbTargetPath, ptnSourceTarget, "Target can not equal to source!") 'I18N
-            r = True
+            hasErrors = True
         End If
 
 
@@ -108,7 +108,7 @@ Partial Public Class TaskConfigurator
         If tbSourcePath.Text <> "" And InStr(App.formattedPath(tbTargetPath.Text), App.formattedPath(tbSourcePath.Text), CompareMethod.Text) > 0 Then
             'target must not be a subdirectory of source
             addValidationError(tbTargetPath, ptnSourceTarget, "Target can not be subdirectory of source!") 'I18N
-            r = True
+            hasErrors = True
         End If
 
         'check backupDelay field
@@ -120,7 +120,7 @@ Partial Public Class TaskConfigurator
             bdtest = CInt(tbBackupDelay.Text.Replace(".", "x").Replace(",", "x"))
         Catch e As Exception
             addValidationError(tbBackupDelay, ptnFileMonitor, "The backup delay must be an integer value!")
-            r = True
+            hasErrors = True
         End Try
 
         'check Port value
@@ -129,7 +129,7 @@ Partial Public Class TaskConfigurator
             pt = CInt(tbRemotePort.Text.Replace(".", "x").Replace(",", "x"))
         Catch e As Exception
             addValidationError(tbRemotePort, ptnRemoteAccess, "The remote port must be an integer value!") 'i18n
-            r = True
+            hasErrors = True
         End Try
 
         'check bufferdelay field
@@ -138,7 +138,7 @@ Partial Public Class TaskConfigurator
             bddtest = CInt(tbBufferDelay.Text.Replace(".", "x").Replace(",", "x"))
         Catch e As Exception
             addValidationError(tbBufferDelay, ptnSourceTargetAdv1, "The backlog delay must be an integer value!")
-            r = True
+            hasErrors = True
         End Try
 
         'And can it be zero
@@ -148,18 +148,18 @@ Partial Public Class TaskConfigurator
             If (CInt(tbBufferDelay.Text) < 1) Then
                 tbBufferDelay.Text = "1"
                 addValidationWarning(tbBufferDelay, ptnSourceTargetAdv1, "The backlog delay must be 1 second or more, the value has been set to 1!")
-                w = True
+                hasWarnings = True
             End If
 
             'WARNING: too low value issue
             If (CInt(tbBufferDelay.Text) < 10) Then
                 addValidationWarning(tbBufferDelay, ptnSourceTargetAdv1, "The backlog delay is less than 10 seconds, this might stress your system (recommended value = 30 seconds or more)!")
-                w = True
+                hasWarnings = True
             End If
 
         Catch e As Exception
             addValidationError(tbBufferDelay, ptnSourceTargetAdv1, "The backlog delay must be an integer value!")
-            r = True
+            hasErrors = True
         End Try
 
         'check numberOfVersions field
@@ -168,7 +168,7 @@ Partial Public Class TaskConfigurator
             nvtest = CInt(tbNrOfVersions.Text.Replace(".", "x").Replace(",", "x"))
         Catch e As Exception
             addValidationError(tbNrOfVersions, ptnFileVersioning, "The number of versions must be an integer value!")
-            r = True
+            hasErrors = True
         End Try
 
         'And can it be zero
@@ -177,38 +177,38 @@ Partial Public Class TaskConfigurator
             If (CInt(tbNrOfVersions.Text) < 0) Then
                 tbNrOfVersions.Text = "0"
                 addValidationWarning(tbNrOfVersions, ptnFileVersioning, "The number of versions must be 0 or more, the value has been set to 0!")
-                w = True
+                hasWarnings = True
             End If
         Catch e As Exception
             addValidationError(tbNrOfVersions, ptnFileVersioning, "The number of versions must be an integer value!")
-            r = True
+            hasErrors = True
         End Try
 
         'startup is set to manual
         If cbStartup.Text = TaskConfiguration.StartModes.Manual.ToString And aValidateMode >= TaskConfigurator.ValidateMode.navigate Then
             addValidationWarning(tbSourcePath, ptnScheduling, "Startup is set to manual!")
-            w = True
+            hasWarnings = True
         End If
 
         'target is not validated for deviceType
         If Not cbValidateTarget.Checked And aValidateMode >= TaskConfigurator.ValidateMode.navigate And Not App.DriveTypes.Fixed.ToString.Equals(lbDriveType.Text) Then
             addValidationWarning(tbSourcePath, ptnSourceTarget, "Target validation is deactivated!")
-            w = True
+            hasWarnings = True
         End If
 
         'check if target directory exists:
         If tbTargetPath.Text <> "" And IO.Directory.Exists(tbTargetPath.Text) = False And aValidateMode >= ValidateMode.navigate Then
             addValidationWarning(tbSourcePath, ptnSourceTarget, "The target path does not exist!")
-            w = True
+            hasWarnings = True
         End If
 
         'check if source directory exists:
         If tbSourcePath.Text <> "" And IO.Directory.Exists(tbSourcePath.Text) = False And aValidateMode >= ValidateMode.navigate Then
             addValidationWarning(tbSourcePath, ptnSourceTarget, "The source path does not exist!")
-            w = True
+            hasWarnings = True
         End If
 
-        ' The status text follows the tree counts, not the r and w flags.
+        ' The status text follows the tree counts, not the hasErrors and hasWarnings flags.
         If gErrorNode.Nodes.Count > 0 Then
             lbTaskStatus.Text = "Your task contains errors!" & vbCrLf & vbCrLf & "Fix these errors before saving the task."
         ElseIf gWarningNode.Nodes.Count > 0 Then
@@ -217,7 +217,7 @@ Partial Public Class TaskConfigurator
             lbTaskStatus.Text = "Your task is ready to be used!"
         End If
 
-        Return Not (r)
+        Return Not (hasErrors)
     End Function
 
     ''' <summary>
