@@ -147,16 +147,16 @@ Public Class TaskManager
     ''' manual tasks are left alone.
     ''' </summary>
     Public Sub reloadFailed()
-        Dim lRemovedObjects As New ArrayList
+        Dim lTasks As New ArrayList
         Dim lHasTasks As Boolean = False
 
         If Not gTasks Is Nothing Then
             If gTasks.Count > 0 Then lHasTasks = True
         End If
         If lHasTasks Then
-            lRemovedObjects.AddRange(gTasks)
+            lTasks.AddRange(gTasks)
             Dim lFcm As FileChangeMonitorV2
-            For Each lFcm In lRemovedObjects
+            For Each lFcm In lTasks
                 If lFcm.config.StartMode = TaskConfiguration.StartModes.Automatic And lFcm.running = False Then
                     lFcm.restartFsmThread()
                 End If

@@ -84,9 +84,9 @@ Public Class WorkSpaceManager
             Dim c As Control = DirectCast(aSender, Control)
             ' The help key has the form "ParentName.ControlName", for example
             ' "tsSettings.tsbSettings".
-            Dim r As String = c.Parent.Name & "." & c.Name
-            If r <> (Nothing) Or r <> "" Then
-                RaiseEvent setInstantHelp(r)
+            Dim lName As String = c.Parent.Name & "." & c.Name
+            If lName <> (Nothing) Or lName <> "" Then
+                RaiseEvent setInstantHelp(lName)
             End If
         End If
     End Sub
