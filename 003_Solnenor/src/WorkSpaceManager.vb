@@ -136,8 +136,6 @@ Public Class WorkSpaceManager
 
     Public Sub EditGroups()
         Dim PAGE_NAME As String = "EDIT_GROUPS"
-        ' Spaces in keys become underscores, so tasks named "My Task" and "My_Task" resolve to the
-        ' same tab.
         PAGE_NAME = PAGE_NAME.Replace(" ", "_")
 
         If WorkPages.TabPages.ContainsKey(PAGE_NAME) Then
