@@ -3,6 +3,7 @@ Imports System.IO
 Partial Public Class TaskConfigurator
     Inherits WorkSpace
 
+#Region "Properties"
     Public Property config() As TaskConfiguration
         Get
             Return gConfig
@@ -19,6 +20,7 @@ Partial Public Class TaskConfigurator
             gMode = value
         End Set
     End Property
+#End Region
     Public Function getTargetRoot() As String
         'if ejected due to backup-stop and the device the files need to go to is not present
         'then System.IO.Path.GetPathRoot(tbTargetPath.Text) returns nothing. This causes crashes

@@ -1,6 +1,0 @@
-Partial Public Class TaskConfigurator
-    Inherits WorkSpace
-#Region "Properties"
-#End Region
-
-End Class
