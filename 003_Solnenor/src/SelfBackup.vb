@@ -106,11 +106,11 @@ Public Class SelfBackup
     ''' <summary>
     ''' The argument order sets the direction, so restore passes the backup folder as the source.
     ''' Each target folder is emptied first so files removed at the source do not linger. A missing
-    ''' source subfolder leaves its target as it is, and a missing source is refused before anything
-    ''' is deleted.
+    ''' source subfolder leaves its target as it is, and a source without the settings file is refused
+    ''' before anything is deleted.
     ''' </summary>
     Private Shared Sub doBackup(ByVal aSourcePath As String, ByVal aTargetPath As String)
-        If Not Directory.Exists(aSourcePath) Then Throw New DirectoryNotFoundException("No saved configuration in " & aSourcePath)
+        If Not IO.File.Exists(IO.Path.Combine(aSourcePath, IO.Path.GetFileName(App.getAppPropertyFile()))) Then Throw New FileNotFoundException("No saved configuration in " & aSourcePath)
         If Not Directory.Exists(aTargetPath) Then
             Directory.CreateDirectory(aTargetPath)
         End If

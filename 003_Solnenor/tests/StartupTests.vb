@@ -239,6 +239,11 @@ Public Class StartupTests
         DirectCast(lSettings.Controls.Find("bSelfRestoreNow", True)(0), Button).PerformClick()
         Assert.Equal("saved", App.getProperty("Marker", ""))
         Assert.Contains(NotificationManager.getLastMessages().ToArray(), Function(m) CStr(m).Contains("Could not restore the configuration"))
+        ' nor does a backup folder with nothing saved in it
+        Directory.CreateDirectory(Path.Combine(gRoot, "hollow", App.getAppName() & " settings"))
+        lSettings.Controls.Find("tbSelfBackupPath", True)(0).Text = Path.Combine(gRoot, "hollow")
+        DirectCast(lSettings.Controls.Find("bSelfRestoreNow", True)(0), Button).PerformClick()
+        Assert.True(IO.File.Exists(App.getAppPropertyFile()))
     End Sub
 
     <Fact>
