@@ -3,6 +3,7 @@ Imports Solnenor.App
 Public Class TaskDeletor
     Inherits WorkSpace
     Private gConfig As TaskConfiguration
+    Private gTask As FileChangeMonitorV2
 
     Public Property config() As TaskConfiguration
         Get
@@ -23,7 +24,8 @@ Public Class TaskDeletor
             Return False
         End If
 
-        config = WorkSpaceManager.getInstance.gTaskManager.selectedTask.config
+        gTask = WorkSpaceManager.getInstance.gTaskManager.selectedTask
+        config = gTask.config
         lbTaskName.Text = config.Name
         lbSourcePath.Text = config.SourcePath
         lbTargetPath.Text = config.TargetPath
@@ -34,9 +36,13 @@ Public Class TaskDeletor
     End Function
 
     Private Sub btDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btDelete.Click
-        ' DeleteTask acts on the task manager's current selection; config only holds what was
-        ' displayed.
-        WorkSpaceManager.getInstance.gTaskManager.DeleteTask(False)
+        ' DeleteTask acts on the task manager's current selection, so the task this tab was opened
+        ' for is selected for it, and the list's own selection is given back afterwards.
+        Dim lManager As TaskManager = WorkSpaceManager.getInstance.gTaskManager
+        Dim lSelected As FileChangeMonitorV2 = lManager.selectedTask
+        lManager.setSelectedTask(gTask)
+        lManager.DeleteTask(False)
+        If lSelected IsNot gTask Then lManager.setSelectedTask(lSelected)
         WorkSpaceManager.getInstance.CloseTask(Me.Parent.Name)
     End Sub
 

@@ -306,8 +306,9 @@ Public Class EngineTests
     Public Sub TaskListShowsStopsStartsAndDeletesTheTask()
         saveTask(Sub(c) c.groupName = "My Tasks")
         App.appIcon = New NotifyIcon
-        Using lForm As New Form, lManager As New TaskManager
-            lForm.Controls.Add(lManager)
+        Using lForm As New Form, lSpaces As New WorkSpaceManager
+            Dim lManager As TaskManager = lSpaces.gTaskManager
+            lForm.Controls.Add(lSpaces)
             lForm.Show()
             ' As the editor does after Save.
             gFcm = lManager.loadTask(App.getConfigFile(gName), False)
@@ -324,10 +325,19 @@ Public Class EngineTests
             Assert.Equal({"False", "Stopped", "2"}, {CStr(gFcm.running), lRow.SubItems(2).Text, CStr(lRow.ImageIndex)})
             lManager.stopStartSelectedTask("invert")
             Assert.True(gFcm.running)
-            lManager.DeleteTask(False)
-            Assert.Equal(0, lList.Items.Count)
+            ' The delete tab deletes the task it was opened for, whatever the list selects by then.
+            saveTask(Sub(c) c.Name = gName & "x")
+            Dim lOther As FileChangeMonitorV2 = lManager.loadTask(App.getConfigFile(gName & "x"), False)
+            lSpaces.DeleteTask(gFcm.config)
+            lOther.visualizer.Selected = True
+            DirectCast(lSpaces.Controls.Find("btDelete", True)(0), Button).PerformClick()
+            Assert.Same(lOther, lList.Items(0).Tag)
             Assert.False(gFcm.running)
             Assert.False(IO.File.Exists(App.getConfigFile(gName)))
+            Assert.True(IO.File.Exists(App.getConfigFile(gName & "x")))
+            lManager.DeleteTask(False)
+            Assert.Equal(0, lList.Items.Count)
+            Assert.False(IO.File.Exists(App.getConfigFile(gName & "x")))
         End Using
         App.appIcon.Dispose()
         App.appIcon = Nothing
