@@ -301,6 +301,9 @@ Partial Public Class TaskConfigurator
             gConfig.target.name = tbTaskName.Text
             gConfig.TargetPath = App.formattedPath(tbTargetPath.Text)
             gConfig.onlyCopyIfNewer = cbOnlyCopyIfNewer.Checked
+            ' A ticked box makes the target need validation before it is checked, as loading a
+            ' task with validation on does.
+            If cbValidateTarget.Checked Then gConfig.target.mustValidate = True
             ' If the target is unavailable, validation is skipped and the save still goes on.
             If gConfig.target.isAvailable(True) Then
                 If Not gConfig.target.isValid(True) Then

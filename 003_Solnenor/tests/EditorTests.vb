@@ -39,6 +39,45 @@ Public Class EditorTests
         Assert.Contains("The backup delay must be an integer value!", errors(lEditor))
         lEditor.tbBackupDelay.Text = "99999999999"
         Assert.Contains("The backup delay must be an integer value!", errors(lEditor))
+
+        ' a task saved with it off asks the trust question once it is ticked in the task's editor
+        Dim lTask As String = "Validate " & Guid.NewGuid.ToString("N").Substring(0, 8)
+        Dim lRoot As String = Path.Combine(Path.GetTempPath(), lTask)
+        Dim lMarker As String = Path.Combine(lRoot & "-tgt", App.getValidationName(lTask))
+        Directory.CreateDirectory(lRoot)
+        Directory.CreateDirectory(App.getConfigPath)
+        Try
+            lEditor.tbBackupDelay.Text = "3"
+            lEditor.tbTaskName.Text = lTask
+            lEditor.tbSourcePath.Text = lRoot
+            lEditor.tbTargetPath.Text = lRoot & "-tgt"
+            Using lBoxes As New DialogAnswerer(DialogResult.Yes)
+                Assert.True(TestHost.waitFor(Function() Not lEditor.bgwDriveTypeDetector.IsBusy))
+                lEditor.cbValidateTarget.Checked = False
+            End Using
+            Using lBoxes As New DialogAnswerer(DialogResult.No)
+                Assert.True(lEditor.save(True))
+            End Using
+            IO.File.Delete(lMarker)
+            Using lSpaces As New WorkSpaceManager
+                lSpaces.gTaskManager.setSelectedTask(New FileChangeMonitorV2(App.getConfigName(lTask)))
+                Dim lEdit As New TaskConfigurator()
+                lEdit.initialize(WorkSpace.initMode.Edit)
+                Assert.True(TestHost.waitFor(Function() Not lEdit.bgwDriveTypeDetector.IsBusy))
+                lEdit.cbValidateTarget.Checked = True
+                Using lBoxes As New DialogAnswerer(DialogResult.Yes)
+                    Assert.True(lEdit.save(True))
+                    Assert.Contains("Do you trust this", String.Join(vbLf, lBoxes.Texts))
+                End Using
+            End Using
+            Assert.True(IO.File.Exists(lMarker))
+        Finally
+            IO.File.Delete(App.getConfigFile(lTask))
+            IO.File.Delete(App.getFilterFile(lTask))
+            For Each lFolder As String In {App.getBackLogPath(lTask), lRoot, lRoot & "-tgt"}
+                If Directory.Exists(lFolder) Then Directory.Delete(lFolder, True)
+            Next
+        End Try
     End Sub
 
     <Fact>
