@@ -376,7 +376,7 @@ Public Class DirTree
         Try
             Dim dirData As DirData = aDirNode.dirData
             filepath = dirData.path
-            If (Not filepath.EndsWith("\")) Then filepath = filepath + "\"
+            If (Not filepath.EndsWith(App.getPathSeperator())) Then filepath = filepath + App.getPathSeperator()
             ' If subdirectories are not wanted or the folder is missing, prepared stays False and
             ' the folder is read again next time.
             If (aIncludeSubdirectories And IO.Directory.Exists(filepath)) Then
@@ -466,7 +466,7 @@ Public Class DirTree
                         ' masks are kept and written back on the next save.
                         currentNode = createDirTreeNode(dirNameNode.InnerText, rootNode)
                         hasTroubles = True
-                        notAllreadyPrepared.Add(rootNode.getPath() & "\" & dirNameNode.InnerText)
+                        notAllreadyPrepared.Add(rootNode.getPath() & App.getPathSeperator() & dirNameNode.InnerText)
                     End Try
 
 
@@ -525,12 +525,12 @@ Public Class DirTree
     'Finds a dirTreeNode if it exists...
     Function findDirTreeNode(ByVal aPath As String, ByVal aNode As DirTreeNode) As DirTreeNode
         Dim resultat As DirTreeNode = aNode
-        Dim idx As Integer = aPath.IndexOf("\")
+        Dim idx As Integer = aPath.IndexOf(App.getPathSeperator())
         Dim aNodeName As String = aPath
         Dim restPath As String = ""
         Dim foundIt As Boolean = False
 
-        ' The path is split at its first backslash. A leading backslash (idx = 0) leaves the whole
+        ' The path is split at its first separator. A leading separator (idx = 0) leaves the whole
         ' path as one name.
         If (idx > 0) Then
             aNodeName = aPath.Substring(0, idx)
@@ -558,7 +558,7 @@ Public Class DirTree
         End If
         If Not foundIt Then
             ' Callers rely on this exception to fall back to createDirTreeNode.
-            Throw New Exception("This path does not exist: " & aNode.getPath() & "\" & aNodeName)
+            Throw New Exception("This path does not exist: " & aNode.getPath() & App.getPathSeperator() & aNodeName)
         End If
         Return resultat
     End Function
@@ -566,7 +566,7 @@ Public Class DirTree
     'Creates a dirTreeNode if it does not exist...
     Function createDirTreeNode(ByVal aPath As String, ByVal aNode As DirTreeNode) As DirTreeNode
         Dim resultat As DirTreeNode = aNode
-        Dim idx As Integer = aPath.IndexOf("\")
+        Dim idx As Integer = aPath.IndexOf(App.getPathSeperator())
         Dim aNodeName As String = aPath
         Dim restPath As String = ""
         Dim foundIt As Boolean = False
@@ -592,7 +592,7 @@ Public Class DirTree
         ' Deeper segments are then created beneath it.
         If Not foundIt Then
 
-            Dim newDir As New DirData(aNode.getPath & "\" & aNodeName)
+            Dim newDir As New DirData(aNode.getPath & App.getPathSeperator() & aNodeName)
             Dim newNode As New DirTreeNode(newDir.label)
             newNode.dirData = newDir
             newNode.ForeColor = Color.Red
@@ -611,7 +611,7 @@ Public Class DirTree
             resultat = createDirTreeNode(restPath, resultat)
         End If
         If Not foundIt Then
-            Throw New Exception("This path does not exist: " & aNode.getPath() & "\" & aNodeName)
+            Throw New Exception("This path does not exist: " & aNode.getPath() & App.getPathSeperator() & aNodeName)
         End If
         Return resultat
     End Function

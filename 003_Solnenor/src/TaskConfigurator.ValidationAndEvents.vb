@@ -387,9 +387,9 @@ Partial Public Class TaskConfigurator
                     FilterConfigurator1.loadDefaultFilters(True, "*.*")
                 End If
 
-                ' The same path with or without a trailing backslash counts as unchanged, e.g.
+                ' The same path with or without a trailing separator counts as unchanged, e.g.
                 ' "C:\Data" and "C:\Data\", so nothing is reloaded.
-                If tbSourcePath.Text = FilterConfigurator1.lastLoadedPath Or tbSourcePath.Text = FilterConfigurator1.lastLoadedPath & "\" Then Exit Sub
+                If tbSourcePath.Text = FilterConfigurator1.lastLoadedPath Or tbSourcePath.Text = FilterConfigurator1.lastLoadedPath & App.getPathSeperator() Then Exit Sub
 
                 ' Only custom filters prompt before being discarded. Cancelling puts the previous
                 ' source path back into the text box.

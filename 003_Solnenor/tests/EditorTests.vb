@@ -108,7 +108,7 @@ Public Class EditorTests
         Dim lSource As String = Path.Combine(Path.GetTempPath(), "filterlist-" & Guid.NewGuid.ToString("N"), "data")
         Dim lTask As String = "FilterList " & Guid.NewGuid.ToString("N").Substring(0, 8)
         ' the subfolder has the name of its parent
-        Directory.CreateDirectory(Path.Combine(lSource, "data"))
+        Directory.CreateDirectory(Path.Combine(lSource, "data", "old"))
         Directory.CreateDirectory(App.getConfigPath)
         IO.File.WriteAllText(App.getFilterFile(lTask), "<filter><directory><name></name><include>*.*</include></directory>" &
                              "<directory><name>data</name><include>*.doc</include></directory></filter>")
@@ -141,6 +141,19 @@ Public Class EditorTests
                     invoke(lFilters, "delete" & lKind & "Mask")
                     Assert.DoesNotContain("*.log", lMasks())
                 Next
+
+                ' the masks of a subfolder and of its own subfolder come back on their folders
+                Dim lSub As DirTreeNode = DirectCast(lRoot.Nodes(0), DirTreeNode)
+                ' as expanding it does
+                lFilters.DirTree1.prepareDirNode(lSub, True)
+                lSub.addExcludeMask("secret+(1).txt", False)
+                DirectCast(lSub.Nodes(0), DirTreeNode).addExcludeMask("*.bak", False)
+                lFilters.saveFilters(lTask)
+                lFilters.loadFilters(True)
+                Assert.Equal(1, lFilters.DirTree1.Nodes(0).Nodes.Count)
+                lSub = DirectCast(lFilters.DirTree1.Nodes(0).Nodes(0), DirTreeNode)
+                Assert.Equal({"secret+(1).txt"}, lSub.excludeMasks.ToArray)
+                Assert.Equal({"*.bak"}, DirectCast(lSub.Nodes(0), DirTreeNode).excludeMasks.ToArray)
 
                 ' a right click on empty space leaves no folder selected; the last row still goes
                 lFilters.DirTree1.SelectedNode = Nothing
