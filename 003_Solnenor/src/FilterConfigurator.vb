@@ -220,12 +220,11 @@ Public Class FilterConfigurator
         lRootNode.dirData = lDirData
 
         Me.DirTree1.Nodes.Add(lRootNode)
-        lRootNode.Expand()
 
         Me.DirTree1.prepareDirectory(lRootNode, Me.cbIncludeSubdirectories.Checked)
         Me.DirTree1.loadFilters(gTaskName, Me.cbIncludeSubdirectories.Checked)
 
-        ' Expanded again once prepareDirectory has added the children.
+        ' Expanded once prepareDirectory has added the children.
         lRootNode.Expand()
         lRootNode.EnsureVisible()
         Me.DirTree1.EndUpdate()
@@ -259,7 +258,6 @@ Public Class FilterConfigurator
         lRootNode.StateImageIndex = 0
 
         Me.DirTree1.Nodes.Add(lRootNode)
-        lRootNode.Expand()
 
         Me.DirTree1.prepareDirectory(lRootNode, Me.cbIncludeSubdirectories.Checked)
         Me.DirTree1.loadDefaultFilters(aDefaultMask)

@@ -144,8 +144,6 @@ Public Class EditorTests
 
                 ' the masks of a subfolder and of its own subfolder come back on their folders
                 Dim lSub As DirTreeNode = DirectCast(lRoot.Nodes(0), DirTreeNode)
-                ' as expanding it does
-                lFilters.DirTree1.prepareDirNode(lSub, True)
                 lSub.addExcludeMask("secret+(1).txt", False)
                 DirectCast(lSub.Nodes(0), DirTreeNode).addExcludeMask("*.bak", False)
                 lFilters.saveFilters(lTask)
